@@ -57,7 +57,7 @@ Public Class clsFileIO
         Try
             ' Only the immediate subfolders are listed, not deeper levels.
             Dim sDirs() As String = Directory.GetDirectories(sDir, sWildCard)
-            sDirOut = sDirs
+            sDirOut = pfJoinDir(sDir, sDirs)
             bRet = True
         Catch ex As System.Exception
             Windows.Forms.MessageBox.Show(ex.Message)
@@ -67,6 +67,18 @@ Public Class clsFileIO
 
         Return bRet
 
+    End Function
+
+    ''' <summary>
+    ''' Returns each found path as the folder passed joined to the rest, as Windows does. Mono
+    ''' returns "folder\/name", which breaks callers that cut the name off by the folder's length.
+    ''' </summary>
+    Private Function pfJoinDir(ByVal sDir As String, ByVal sPaths() As String) As String()
+        Dim sHead As String = If(sDir.EndsWith("\") OrElse sDir.EndsWith("/"), sDir, sDir & Path.DirectorySeparatorChar)
+        For i As Integer = 0 To sPaths.Length - 1
+            sPaths(i) = sHead & sPaths(i).Substring(sDir.Length).TrimStart("\"c, "/"c)
+        Next
+        Return sPaths
     End Function
 
     ''' <summary>
@@ -217,8 +229,8 @@ Public Class clsFileIO
 
         Try
             Dim sFiles() As String = _
-                Directory.GetFiles(sDir, sWildCard, SearchOption.AllDirectories)
-            sFileOut = sFiles
+                Directory.GetFiles(sDir, sWildCard, IO.SearchOption.AllDirectories)
+            sFileOut = pfJoinDir(sDir, sFiles)
             bRet = True
         Catch ex As System.Exception
             Windows.Forms.MessageBox.Show(ex.Message)

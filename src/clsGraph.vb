@@ -457,6 +457,59 @@ Public Class clsGraph
     End Sub
 
     '=========================================================================================
+    'INFO:   基準データ算出可否チェック（日射量・温度）
+    '=========================================================================================
+    Private Function chkKisoData(csvData As clsDefine.CsvData, iStIdx As Integer, GridSyosai As DataGridView, iSyousaiNo As Integer) As Integer
+        Dim iStCode As Integer = 0
+        Dim sNg As Single = -99.9
+
+        Try
+            ' Irradiance as shown in detail cell 10, temperature as behind cell 15.
+            Dim fNisya As Single = csvData.tData(csvData.iDtCnt - 2).fData((iStIdx * 4) + 2)
+            Dim fOndo As Single = csvData.tData(csvData.iDtCnt - 1).fData((iStIdx * 4) + 3)
+
+            If fNisya = sNg Or fNisya <= 0 Then
+                iStCode = iStCode Or &H1
+            End If
+            If fOndo = sNg Then
+                iStCode = iStCode Or &H2
+            End If
+        Catch ex As Exception
+            Throw
+        End Try
+
+        Return iStCode
+    End Function
+
+    '=========================================================================================
+    'INFO:   測定データをSTC（1000W/m2・25℃）に換算する（JIS C 8913 / IEC 60891 手順1）
+    '=========================================================================================
+    Private Sub setDataKiso(csvData As clsDefine.CsvData, PanelInf As clsDefine.PANEL, ByRef dVlt() As Double, ByRef dCrt() As Double, iCol As Integer)
+        Dim iDNum As Integer
+
+        Try
+            Dim dNisya As Double = csvData.tData(csvData.iDtCnt - 2).fData(iCol + 1)    '日射量
+            Dim dOndo As Double = csvData.tData(csvData.iDtCnt - 1).fData(iCol + 2)     '温度
+            Dim dIsc As Double = csvData.tData(csvData.iDtCnt - 1).fData(iCol - 1)      'Isc
+            Dim dT As Double = 25 - dOndo
+
+            ReDim dVlt(csvData.iDtCnt - 1)
+            ReDim dCrt(csvData.iDtCnt - 1)
+
+            For iDNum = 0 To csvData.iDtCnt - 1
+                Dim dI1 As Double = csvData.tData(iDNum).fData(iCol - 1)
+                Dim dV1 As Double = csvData.tData(iDNum).fData(iCol)
+                dCrt(iDNum) = dI1 + dIsc * (1000 / dNisya - 1) + PanelInf.fTanraku * dT
+                dVlt(iDNum) = dV1 - PanelInf.fTyokuretu * (dCrt(iDNum) - dI1) - PanelInf.fKyokusen * dCrt(iDNum) * dT + PanelInf.fKaihou * dT
+            Next iDNum
+
+        Catch ex As Exception
+            Throw
+        End Try
+
+    End Sub
+
+    '=========================================================================================
     'INFO:     基準データの値を詳細リストに表示
     '=========================================================================================
     Private Sub setKizunDataDisp(iStNum As Integer, csvData As clsDefine.CsvData, stkijun As clsDefine.DTKijun,

@@ -38,7 +38,10 @@ Public Class dlgDrive
                 ReDim Preserve sDrive(iCnt)
                 ReDim Preserve sName(iCnt)
 
+                ' The root must end with a separator, as "E:\" does, since callers join folder
+                ' names straight onto it; Mono names a mount point without one.
                 sDrive(iCnt) = sItem.Name 'ドライブ名
+                If Not sDrive(iCnt).EndsWith(IO.Path.DirectorySeparatorChar) Then sDrive(iCnt) &= IO.Path.DirectorySeparatorChar
                 ' VolumeLabel is read only on ready drives, because reading it on a drive that is
                 ' not ready throws an IOException.
                 If sItem.IsReady = True Then

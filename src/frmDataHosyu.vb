@@ -253,7 +253,7 @@ Public Class frmDataHosyu
 
         '顧客選択ダイアログを表示
         Select Case clsLanguage.LanguageType
-            Case CLng(LANGUAGE_TYPE.TYPE_IS_JAPANESE)
+            Case CLng(LanguageKind.Japanese)
                 ' The dialog opens 125 pixels below and 25 pixels right of the form's top-left
                 ' corner.
                 dlgLang.pbTop = Me.Top + 125
@@ -262,7 +262,7 @@ Public Class frmDataHosyu
                 resDLG = dlgLang.DialogResult
                 sKokyakuName = dlgLang.sKokyakuName
                 sKokyakuCode = dlgLang.sKokyakuCode
-            Case CLng(LANGUAGE_TYPE.TYPE_IS_ENGLISH)
+            Case CLng(LanguageKind.English_US)
                 dlgLangEN.pbTop = Me.Top + 125
                 dlgLangEN.pbLeft = Me.Left + 25
                 dlgLangEN.ShowDialog()

@@ -146,7 +146,7 @@ Partial Public Class frmGraph
             btnPrintGrh.Text = LanguageItemList(523).ToString '印刷
             btnCloseGrh.Text = LanguageItemList(524).ToString '閉じる
 
-            GraphZahyoInitialize()
+            clsGra.GraphZahyoInitialize()
 
             ' Display, draw and print stay disabled until a customer or date has been chosen.
             btnGraphDisp.Enabled = False
@@ -227,15 +227,15 @@ Partial Public Class frmGraph
             btnKihonPosUp.Enabled = False
 
             '座標項目の初期化
-            InitZahyoPtNum()
+            clsGra.InitZahyoPtNum()
 
             iMaxRowNumCom = 10
 
             '初期化処理
             KihonHikaKuAddDelEn_Init()
 
-            ExcelOutOutputStcClr()
-            ExcelOutOutputSokClr()
+            clsGra.ExcelOutOutputStcClr()
+            clsGra.ExcelOutOutputSokClr()
 
             ' The IV and basic data options start checked on both tabs.
             chkIVTokuseiSetei.Checked = True
@@ -279,7 +279,7 @@ Partial Public Class frmGraph
 
             '言語判定
             Select Case LanguageType
-                Case eType.JPN
+                Case LanguageKind.Japanese
                     ' The dialog opens 65 px right of and below the form's top-left corner.
                     dlgK.pbTop = Me.Top + 65
                     dlgK.pbLeft = Me.Left + 65
@@ -289,7 +289,7 @@ Partial Public Class frmGraph
                     sKokyakuName = dlgK.sKokyakuName
                     sKokyakuCode = dlgK.sKokyakuCode
 
-                Case eType.EN
+                Case LanguageKind.English_US
                     dlgKen.pbTop = Me.Top + 65
                     dlgKen.pbLeft = Me.Left + 65
                     dlgKen.ShowDialog()
@@ -367,6 +367,7 @@ Partial Public Class frmGraph
 
     Private Sub btnCloseGrh_Click(sender As Object, e As EventArgs) _
         Handles btnCloseGrh.Click
+        Me.Close()
 
     End Sub
 

@@ -204,10 +204,10 @@ Partial Public Class frmGraph
             Dim i As Integer = 0
 
             If HikakuChk = True Then
-                sDiff1 = GridData.Rows(SelRowIndex).Cells(26).Value
+                sDiff1 = GridData.Rows(SelRowIndex).Cells(_CELL_ROWS_HEIGHT).Value
                 ' Comparison entries are removed only when the row's column 16 holds the current
-                ' customer code. The row's column 26 is the key that is matched against column 7
-                ' of GridHikaku.
+                ' customer code. The row's column 12 (kind code) is the key that is matched against
+                ' column 7 of GridHikaku.
                 If txtKokyakuCodeText.Equals(GridData.Rows(SelRowIndex).Cells(16).Value) Then
                     '変更前のSHEET名＋テスト番号を削除
                     DataDelComHikakuDel(sDiff1)

@@ -111,7 +111,7 @@ Public Class frmMaintenance
         '顧客情報タブ項目初期化
         '----------------------------
         ' 顧客情報　登録
-        If LanguageType.Equals(LanguageTypes.Japanese) = False Then
+        If LanguageType.Equals(LanguageKind.Japanese) = False Then
             ' The kana field and its required marker are hidden outside Japanese, and
             ' SetGamenToTable derives the kana from the name instead.
             Label31.Visible = False
@@ -130,7 +130,7 @@ Public Class frmMaintenance
 
         ' Japanese postal codes are 7 digits with no hyphen, since the digit check rejects "-".
         ' Date boxes allow 10 characters in Japanese and 11 otherwise.
-        If LanguageType.Equals(LanguageTypes.Japanese) Then
+        If LanguageType.Equals(LanguageKind.Japanese) Then
             txtYuubinbangou.MaxLength = 7  '郵便番号
             txtJyuusyo.MaxLength = 50  '住所
             txtTel1.MaxLength = 11  '電話1
@@ -232,7 +232,7 @@ Public Class frmMaintenance
         Dim sKokyakuName As String = String.Empty
         Dim sKokyakuCode As String = String.Empty
         Select Case LanguageType
-            Case LanguageTypes.Japanese
+            Case LanguageKind.Japanese
                 '顧客選択「表示位置指定」　2017.04.14
                 sKokyakuDialog_J.pbTop = Me.Top + 150
                 sKokyakuDialog_J.pbLeft = Me.Left + 25
@@ -240,7 +240,7 @@ Public Class frmMaintenance
                 sDialogResult = sKokyakuDialog_J.DialogResult
                 sKokyakuName = sKokyakuDialog_J.sKokyakuName
                 sKokyakuCode = sKokyakuDialog_J.sKokyakuCode
-            Case LanguageTypes.English
+            Case LanguageKind.English_US
                 '顧客選択「表示位置指定」　2017.04.14
                 sKokyakuDialog_E.pbTop = Me.Top + 150
                 sKokyakuDialog_E.pbLeft = Me.Left + 25
@@ -830,7 +830,7 @@ Public Class frmMaintenance
         ' 顧客名称
         tblKokyaku.sKokyakuName = txtKokyakuName.Text.Trim()
         ' フリガナ
-        If LanguageType.Equals(LanguageTypes.Japanese) Then
+        If LanguageType.Equals(LanguageKind.Japanese) Then
             ' The kana field is always filled. In languages other than Japanese it is the trimmed
             ' name in upper case, so "Sun Field" becomes "SUN FIELD".
             tblKokyaku.sKanaName = txtNameKana.Text
@@ -880,7 +880,7 @@ Public Class frmMaintenance
         ' 顧客名称
         txtKokyakuName.Text = tblKokyaku.sKokyakuName
         ' フリガナ
-        If LanguageType.Equals(LanguageTypes.Japanese) Then
+        If LanguageType.Equals(LanguageKind.Japanese) Then
             txtNameKana.Text = tblKokyaku.sKanaName
         End If
 
@@ -989,7 +989,7 @@ Public Class frmMaintenance
         Dim ChkBuf As String
         Dim ChkPos As Integer
         ' フリガナ
-        If LanguageType.Equals(LanguageTypes.Japanese) Then
+        If LanguageType.Equals(LanguageKind.Japanese) Then
             ' フリガナ
             If tblKokyaku.sKanaName.Trim = "" Then
                 MsgOut(lblMsgKok, "ERR", LanguageItemList(231))
@@ -1000,7 +1000,7 @@ Public Class frmMaintenance
             ' StrConv Narrow turns full-width kana, letters and digits into half-width. It runs
             ' only on a Japanese OS, so elsewhere full-width input reaches the character check
             ' unchanged.
-            If LanguageType_OS.Equals(LanguageTypes_OS.Japanese) Then
+            If LanguageType_OS.Equals(LanguageKind.Japanese) Then
                 ChkBuf = StrConv(tblKokyaku.sKanaName, VbStrConv.Narrow)
             End If
             ChkBuf = ChkBuf.ToUpper
@@ -1049,7 +1049,7 @@ Public Class frmMaintenance
         If tblKokyaku.sYuubin.Trim <> "" Then
             ' 異体対応のため　2015.05.21
             ChkBuf = tblKokyaku.sYuubin
-            If LanguageType_OS.Equals(LanguageTypes_OS.Japanese) Then
+            If LanguageType_OS.Equals(LanguageKind.Japanese) Then
                 ChkBuf = StrConv(tblKokyaku.sYuubin, VbStrConv.Narrow)
             End If
 
@@ -1067,7 +1067,7 @@ Public Class frmMaintenance
         If tblKokyaku.sTel1.Trim <> "" Then
             ' 異体対応のため　2015.05.21
             ChkBuf = tblKokyaku.sTel1
-            If LanguageType_OS.Equals(LanguageTypes_OS.Japanese) Then
+            If LanguageType_OS.Equals(LanguageKind.Japanese) Then
                 ChkBuf = StrConv(tblKokyaku.sTel1, VbStrConv.Narrow)
             End If
 
@@ -1084,7 +1084,7 @@ Public Class frmMaintenance
         If tblKokyaku.sTel2.Trim <> "" Then
             ' 異体対応のため　2015.05.21
             ChkBuf = tblKokyaku.sTel2
-            If LanguageType_OS.Equals(LanguageTypes_OS.Japanese) Then
+            If LanguageType_OS.Equals(LanguageKind.Japanese) Then
                 ChkBuf = StrConv(tblKokyaku.sTel2, VbStrConv.Narrow)
             End If
 
@@ -1101,7 +1101,7 @@ Public Class frmMaintenance
         If tblKokyaku.sMail.Trim <> "" Then
             ' 異体対応のため　2015.05.21
             ChkBuf = tblKokyaku.sMail
-            If LanguageType_OS.Equals(LanguageTypes_OS.Japanese) Then
+            If LanguageType_OS.Equals(LanguageKind.Japanese) Then
                 ChkBuf = StrConv(tblKokyaku.sMail, VbStrConv.Narrow)
             End If
 
