@@ -92,7 +92,8 @@ Public Class frmDataHosyu
         For Each ctl As Control In GridIchiran.Controls
             If TypeOf ctl Is System.Windows.Forms.VScrollBar Then
                 vsBarHosyu = CType(ctl, System.Windows.Forms.VScrollBar)
-                AddHandler vsBarHosyu.VisibleChanged, New System.EventHandler(AddressOf Me.vsBarHosyu_VisibleChanged)
+                ' Mono's grid hides its bar again on every layout, so keeping it shown there never ends.
+                If Type.GetType("Mono.Runtime") Is Nothing Then AddHandler vsBarHosyu.VisibleChanged, New System.EventHandler(AddressOf Me.vsBarHosyu_VisibleChanged)
             End If
         Next
 

@@ -160,7 +160,8 @@ Partial Public Class frmGraph
             For Each ctls As Control In GridKihon.Controls
                 If TypeOf (ctls) Is VScrollBar Then
                     vsBarKihon = ctls
-                    AddHandler vsBarKihon.VisibleChanged, AddressOf vsBarKihon_VisibleChanged
+                    ' Mono's grid hides its bar again on every layout, so keeping it shown there never ends.
+                    If Type.GetType("Mono.Runtime") Is Nothing Then AddHandler vsBarKihon.VisibleChanged, AddressOf vsBarKihon_VisibleChanged
                 End If
             Next
             ' The loop above takes the grid's own vertical scroll bar from its child controls and
@@ -172,7 +173,8 @@ Partial Public Class frmGraph
             For Each ctls As Control In GridHikaku.Controls
                 If TypeOf (ctls) Is VScrollBar Then
                     vsBarHikaku = ctls
-                    AddHandler vsBarHikaku.VisibleChanged, AddressOf vsBarHikaku_VisibleChanged
+                    ' Mono's grid hides its bar again on every layout, so keeping it shown there never ends.
+                    If Type.GetType("Mono.Runtime") Is Nothing Then AddHandler vsBarHikaku.VisibleChanged, AddressOf vsBarHikaku_VisibleChanged
                 End If
             Next
 

@@ -645,7 +645,7 @@ Partial Public Class frmGraph
                         ' 1, 5, 9, 13). Otherwise the box is cleared, drawn flat in gray and made
                         ' read-only. Header5 needs at least 14 entries.
                         If csvKihon.Header5(1) <> "" Then
-                            DataGridViewCBColumn.FlatStyle = FlatStyle.Popup
+                            DataGridViewCBColumn.FlatStyle = FlatStyle.Standard
                             DataGridViewCBColumn.Style.ForeColor = Color.Black
                             DataGridViewCBCell.ReadOnly = False
                             DataAddComCekBoxChk(DataGridViewCBCell)
@@ -660,7 +660,7 @@ Partial Public Class frmGraph
                         DataGridViewCBCell = row.Cells(3)
                         DataGridViewCBColumn = DirectCast(DataGridViewCBCell, DataGridViewCheckBoxCell)
                         If csvKihon.Header5(5) <> "" Then
-                            DataGridViewCBColumn.FlatStyle = FlatStyle.Popup
+                            DataGridViewCBColumn.FlatStyle = FlatStyle.Standard
                             DataGridViewCBColumn.Style.ForeColor = Color.Black
                             DataGridViewCBColumn.ReadOnly = False
 
@@ -676,7 +676,7 @@ Partial Public Class frmGraph
                         DataGridViewCBCell = row.Cells(4)
                         DataGridViewCBColumn = DirectCast(DataGridViewCBCell, DataGridViewCheckBoxCell)
                         If csvKihon.Header5(9) <> "" Then
-                            DataGridViewCBColumn.FlatStyle = FlatStyle.Popup
+                            DataGridViewCBColumn.FlatStyle = FlatStyle.Standard
                             DataGridViewCBColumn.Style.ForeColor = Color.Black
 
                             DataGridViewCBColumn.ReadOnly = False
@@ -693,7 +693,7 @@ Partial Public Class frmGraph
                         DataGridViewCBCell = row.Cells(5)
                         DataGridViewCBColumn = DirectCast(DataGridViewCBCell, DataGridViewCheckBoxCell)
                         If csvKihon.Header5(13) <> "" Then
-                            DataGridViewCBColumn.FlatStyle = FlatStyle.Popup
+                            DataGridViewCBColumn.FlatStyle = FlatStyle.Standard
                             DataGridViewCBColumn.Style.ForeColor = Color.Black
 
                             DataGridViewCBColumn.ReadOnly = False

@@ -649,7 +649,7 @@ Partial Public Class frmGraph
                         ' A missing suffix makes sRowDataChk(1) or (2) throw. The saver always
                         ' writes both.
                         If sRowDataChk(1).Equals("1") Then
-                            vChkCell1.FlatStyle = FlatStyle.Popup
+                            vChkCell1.FlatStyle = FlatStyle.Standard
                             vChkCell1.Style.ForeColor = Color.Black
                         Else
                             vChkCell1.FlatStyle = FlatStyle.Flat

@@ -854,7 +854,7 @@ Partial Class frmGraph
     '
     'grdKihonDataCol3
     '
-    Me.grdKihonDataCol3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+    Me.grdKihonDataCol3.FlatStyle = System.Windows.Forms.FlatStyle.Standard
     Me.grdKihonDataCol3.HeaderText = "ST1"
     Me.grdKihonDataCol3.Name = "grdKihonDataCol3"
     Me.grdKihonDataCol3.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -863,7 +863,7 @@ Partial Class frmGraph
     '
     'grdKihonDataCol4
     '
-    Me.grdKihonDataCol4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+    Me.grdKihonDataCol4.FlatStyle = System.Windows.Forms.FlatStyle.Standard
     Me.grdKihonDataCol4.HeaderText = "ST2"
     Me.grdKihonDataCol4.Name = "grdKihonDataCol4"
     Me.grdKihonDataCol4.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -872,7 +872,7 @@ Partial Class frmGraph
     '
     'grdKihonDataCol5
     '
-    Me.grdKihonDataCol5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+    Me.grdKihonDataCol5.FlatStyle = System.Windows.Forms.FlatStyle.Standard
     Me.grdKihonDataCol5.HeaderText = "ST3"
     Me.grdKihonDataCol5.Name = "grdKihonDataCol5"
     Me.grdKihonDataCol5.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -881,7 +881,7 @@ Partial Class frmGraph
     '
     'grdKihonDataCol6
     '
-    Me.grdKihonDataCol6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+    Me.grdKihonDataCol6.FlatStyle = System.Windows.Forms.FlatStyle.Standard
     Me.grdKihonDataCol6.HeaderText = "ST4"
     Me.grdKihonDataCol6.Name = "grdKihonDataCol6"
     Me.grdKihonDataCol6.Resizable = System.Windows.Forms.DataGridViewTriState.[True]

@@ -102,7 +102,8 @@ Public Class frmOutPutCsv
             ' keep it shown.
             If TypeOf cControl Is VScrollBar Then
                 Me.vsBarCsvOut = CType(cControl, VScrollBar)
-                AddHandler Me.vsBarCsvOut.VisibleChanged, AddressOf Me.vsBarCsvOut_VisibleChanged
+                ' Mono's grid hides its bar again on every layout, so keeping it shown there never ends.
+                If Type.GetType("Mono.Runtime") Is Nothing Then AddHandler Me.vsBarCsvOut.VisibleChanged, AddressOf Me.vsBarCsvOut_VisibleChanged
             End If
         Next
         Me.vsBarCsvOut.Show()

@@ -71,7 +71,8 @@ Public Class frmWariate
         For Each c As Control In GridIchiran.Controls
             If TypeOf c Is VScrollBar = True Then
                 vsBarWari = c
-                AddHandler vsBarWari.VisibleChanged, AddressOf vsBarWari_VisibleChanged
+                ' Mono's grid hides its bar again on every layout, so keeping it shown there never ends.
+                If Type.GetType("Mono.Runtime") Is Nothing Then AddHandler vsBarWari.VisibleChanged, AddressOf vsBarWari_VisibleChanged
             End If
         Next
 

@@ -126,6 +126,32 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Points As New DataPointCollection
     End Class
 
+    ' A chart collection: any change repaints the chart that owns it.
+    Public Class ChartElementCollection(Of T)
+        Inherits Collection(Of T)
+
+        Private ReadOnly _chart As Chart
+
+        Friend Sub New(ByVal chart As Chart)
+            _chart = chart
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
+            MyBase.InsertItem(index, item)
+            _chart.Invalidate()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            _chart.Invalidate()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            _chart.Invalidate()
+        End Sub
+    End Class
+
     Public Class PrintingManager
         Private ReadOnly _chart As Chart
 
@@ -142,12 +168,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Inherits Control
         Implements ISupportInitialize
 
-        Public ReadOnly Property ChartAreas As New Collection(Of ChartArea)
-        Public ReadOnly Property Series As New Collection(Of Series)
-        Public ReadOnly Property Legends As New Collection(Of Legend)
+        Public ReadOnly Property ChartAreas As ChartElementCollection(Of ChartArea)
+        Public ReadOnly Property Series As ChartElementCollection(Of Series)
+        Public ReadOnly Property Legends As ChartElementCollection(Of Legend)
         Public ReadOnly Property Printing As PrintingManager
 
         Public Sub New()
+            ChartAreas = New ChartElementCollection(Of ChartArea)(Me)
+            Series = New ChartElementCollection(Of Series)(Me)
+            Legends = New ChartElementCollection(Of Legend)(Me)
             Printing = New PrintingManager(Me)
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.SupportsTransparentBackColor, True)
         End Sub
