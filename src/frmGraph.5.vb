@@ -367,8 +367,10 @@ Partial Public Class frmGraph
             Dim row As Integer
             Dim coll As Integer
 
-            'チェックボックスの値が変わったら発生
-            If bEventMsk = True Then
+            'チェックボックス(ST1～ST4)の値が変わったら発生
+            ' Only the ST check boxes count: DispSyousai itself writes column 20, which must not
+            ' start a second DispSyousai in the middle of the first.
+            If bEventMsk = True AndAlso e.ColumnIndex >= 2 AndAlso e.ColumnIndex <= 5 Then
                 rowCnt = GridKihonData.RowCount   '行数（繰り返し回数）
                 selectStCount = 0 'チェック数ゼロクリア
 

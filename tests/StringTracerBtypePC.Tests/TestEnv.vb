@@ -62,6 +62,11 @@ Public Module TestEnv
         Return File.ReadAllLines(path, Encoding.UTF8)
     End Function
 
+    ''' <summary>Raises a control's event as the user's input would, through its protected On... method.</summary>
+    Public Sub Raise(c As Control, method As String, args As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(c, {args})
+    End Sub
+
     ''' <summary>A customer row of USER.CSV (14 columns, as pfWriteCsvData writes them).</summary>
     Public Function UserRow(code As String, name As String, Optional kana As String = "ﾃｽﾄ", Optional maker As String = "", Optional model As String = "") As String
         Return $"""{code}"",""{name}"",""{kana}"",""site"",""1000001"",""addr"",""0312345678"","""",""a@b.jp"",""{maker}"",""{model}"","""",""2026/01/01"",""2026/01/01"","
@@ -148,6 +153,17 @@ Public Class ModalAnswer
             End If
         Next
     End Sub
+
+    ''' <summary>Types a full path into an open or save file dialog and presses its OK button.</summary>
+    Public Shared Sub ChooseFile(f As Form, path As String)
+        Dim box = AllControls(f).OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+        box.Text = path
+        DirectCast(f.AcceptButton, Button).PerformClick()
+    End Sub
+
+    Public Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Stop()

@@ -1,0 +1,199 @@
+''' <summary>G1-G4, G6: the graph screen through frmGraph and clsGraph.</summary>
+Public Class GraphTests
+
+    ''' <summary>A customer with two measurements (panel model P-250), as the user has after assignment.</summary>
+    Private Sub Customer(Optional stcRow As String = "", Optional irradiance2 As String = "900", Optional temperature2 As String = "50")
+        Reset()
+        WriteUtf8(P("DATA", "MAKER.CSV"), """0001"",""Maker"",")
+        WriteUtf8(P("DATA", "PANEL.CSV"), """P-250"",""0001"",""0.005"",""-0.12"",""0.4"",""0.0012"",")
+        WriteUtf8(P("DATA", "USER.CSV"), UserRow("0001", "Yamada", "ﾔﾏﾀﾞ", "0001", "P-250"))
+        WriteUtf8(P("DATA", "DATA.CSV"), DataRow("0001", "20261201", "1000S100.CSV"), DataRow("0001", "20261202", "1100S200.CSV"))
+        WriteMeasurement(P("CSV", "20261201", "1000S100.CSV"), stcRow:=stcRow)
+        WriteMeasurement(P("CSV", "20261202", "1100S200.CSV"), irradiance:=irradiance2, temperature:=temperature2)
+        Reload()
+    End Sub
+
+    Private Function OpenWithCustomer() As frmGraph
+        Dim f As New frmGraph
+        f.Show()
+        Using New ModalAnswer(Sub(d)
+                                  Dim k = DirectCast(d, dlgKokyaku)
+                                  k.sKokyakuCode = "0001" : k.sKokyakuName = "Yamada"
+                                  k.DialogResult = DialogResult.OK
+                              End Sub)
+            f.btnKokyakuShow.PerformClick()
+        End Using
+        Return f
+    End Function
+
+    ''' <summary>Picks a row of a list with the mouse (which arms its add button) and presses the button.</summary>
+    Private Sub AddRow(grid As DataGridView, button As Button, row As Integer)
+        Dim r = grid.GetCellDisplayRectangle(1, row, False)
+        Raise(grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + 5, 0))
+        Assert.True(grid.Rows(row).Selected)
+        button.PerformClick()
+    End Sub
+
+    Private Function Both() As frmGraph
+        Dim f = OpenWithCustomer()
+        AddRow(f.GridKihon, f.btnKihonAdd, 0)
+        AddRow(f.GridKihon, f.btnKihonAdd, 1)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CustomerMeasurements_DetailList_StcValues_AndCurves()
+        Customer()
+        Dim f = OpenWithCustomer()
+        Assert.Equal(2, f.GridKihon.RowCount)
+        AddRow(f.GridKihon, f.btnKihonAdd, 0)
+        AddRow(f.GridKihon, f.btnKihonAdd, 1)
+        Assert.Equal(2, f.GridKihonData.RowCount)
+        Assert.Equal(4, f.GridSyousai.RowCount)                          ' ST1 and ST2 of both files
+        Assert.Equal("8.00", f.GridSyousai.Rows(0).Cells(4).Value)       ' measured Isc
+
+        ' Ticking the STC curve while the measured data is shown rebuilds the list once.
+        f.chkKisoTokuseiSetei.Checked = True
+        Assert.Equal(4, f.GridSyousai.RowCount)
+        Using m As New ModalAnswer()
+            f.btnGraphDisp.PerformClick()
+            Assert.Empty(m.Messages)
+        End Using
+        Assert.Equal(1, f.TabControl1.SelectedIndex)
+        Assert.Equal(8, f.chaStDetail.Series.Where(Function(s) s.Points.Count > 0).Count())   ' I-V and STC
+
+        f.chkKihonDataSetei.Checked = False                              ' the list shows the STC values
+        Assert.Equal("9.90", f.GridSyousai.Rows(0).Cells(4).Value)       ' 8 + 8*(1000/800-1) + 0.005*(25-45)
+        Assert.Equal("8.76", f.GridSyousai.Rows(2).Cells(4).Value)       ' 8 + 8*(1000/900-1) + 0.005*(25-50)
+        Assert.Equal("0", f.GridSyousai.Rows(0).Cells(12).Value)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SetDataKiso_FollowsTheProcedureOneCorrection_WithTheFilesStcRow()
+        ' STC row of the file: No 1, alpha 0.004, beta -0.1, Rs 0.5, K 0.00125, 2 in series, 3 in parallel.
+        Customer(stcRow:="1,0.004,-0.1,0.5,0.00125,2,3,8.5,420,MOD,7.9,330")
+        Dim f = Both()
+        Dim gra = CType(GetType(frmGraph).GetField("clsGra", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), clsGraph)
+        Dim stc As New clsSTCData({"1", "0.004", "-0.1", "0.5", "0.00125", "2", "3", "8.5", "420", "MOD", "7.9", "330"})
+        Dim csv As New clsDefine.CsvData
+        Assert.True(gra.csvSokteiDatRead(csv, "S1", "20261201", "1000S100.CSV"))
+        Dim g = 800.0, t = 45.0, isc1 = csv.tData(9).fData(0)
+        For j = 0 To 9
+            Dim i1 As Double = csv.tData(j).fData(0), v1 As Double = csv.tData(j).fData(1)
+            Dim i2 = i1 + isc1 * (1000 / g - 1) + CSng(stc.Tanraku) * (25 - t)
+            Dim v2 = v1 - CSng(stc.Tyokuretu) * (i2 - i1) - CSng(stc.Kyokusen) * i2 * (25 - t) + CSng(stc.Kaihou) * (25 - t)
+            Dim x As Single, y As Single
+            gra.RefKizZahyo(0, j, x, y)
+            Assert.Equal(CSng(v2), x, 3)
+            Assert.Equal(CSng(i2), y, 3)
+        Next
+        Assert.Equal(10, gra.RefKizZahyoPtNum(0))
+        f.Dispose()
+    End Sub
+
+    <Theory>
+    <InlineData("x", "45", "1")>       ' irradiance not a number
+    <InlineData("0", "45", "1")>       ' no irradiance to divide by
+    <InlineData("800", "x", "2")>      ' temperature not a number
+    <InlineData("x", "x", "3")>
+    Public Sub AStringWithoutUsableIrradianceOrTemperature_IsMarked_AndReported(irradiance As String, temperature As String, code As String)
+        Customer(irradiance2:=irradiance, temperature2:=temperature)
+        Dim f = Both()
+        f.chkKisoTokuseiSetei.Checked = True
+        f.chkKihonDataSetei.Checked = False
+        Assert.Equal("0", f.GridSyousai.Rows(0).Cells(12).Value)
+        Assert.Equal(code, f.GridSyousai.Rows(2).Cells(12).Value)
+        Assert.Equal(Color.Red, f.lblMsg.ForeColor)
+        Assert.StartsWith(clsLanguage.LanguageItemList(571), f.lblMsg.Text)
+        Assert.Equal(If(code <> "2", Color.Red, SystemColors.ControlText), f.GridSyousai.Rows(2).Cells(10).Style.ForeColor)
+        Assert.Equal(If(code <> "1", Color.Red, SystemColors.ControlText), f.GridSyousai.Rows(2).Cells(15).Style.ForeColor)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ByDate_Compare_Delete_Move()
+        Customer()
+        File.AppendAllText(P("DATA", "DATA.CSV"), DataRow("0001", "20261203", "1300S200.CSV") & vbCrLf)
+        WriteMeasurement(P("CSV", "20261203", "1300S200.CSV"))
+        Reload()
+        Dim f As New frmGraph
+        f.Show()
+        Using New ModalAnswer(Sub(d)
+                                  DirectCast(d, dlgCalendar).sSelectDate = "20261202"
+                                  d.DialogResult = DialogResult.OK
+                              End Sub)
+            f.btnKeisokuShow.PerformClick()
+        End Using
+        Assert.Equal(1, f.GridKihon.RowCount)                            ' the measurements of that day
+        Assert.Equal("1100S200.CSV", f.GridKihon.Rows(0).Cells(6).Value)
+
+        ' Comparison with the customer's other data, then delete the row that brought it in.
+        f.chkHikaku.Checked = True
+        AddRow(f.GridKihon, f.btnKihonAdd, 0)
+        Assert.Equal(1, f.GridHikaku.RowCount)                           ' the other S2 measurement
+        AddRow(f.GridHikaku, f.btnHikakuAdd, 0)
+        Assert.Equal(2, f.GridKihonData.RowCount)
+        Assert.Equal("1100S200.CSV", f.GridKihonData.Rows(0).Cells(13).Value)
+
+        f.GridKihonData.ClearSelection()
+        f.GridKihonData.Rows(0).Selected = True
+        f.btnKihonPosDn.PerformClick()
+        Assert.Equal("1100S200.CSV", f.GridKihonData.Rows(1).Cells(13).Value)
+
+        f.GridKihonData.ClearSelection()
+        f.GridKihonData.Rows(1).Selected = True
+        Raise(f.GridKihonData, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, f.GridKihonData.GetRowDisplayRectangle(1, False).Y + 3, 0))
+        Using m As New ModalAnswer()
+            f.btnKihonDel.PerformClick()
+            Assert.Empty(m.Messages)
+        End Using
+        Assert.Equal(1, f.GridKihonData.RowCount)
+        Assert.Equal(2, f.GridSyousai.RowCount)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SelectionIsSavedToAFile_AndLoadedBack()
+        Customer()
+        Dim f = Both()
+        f.chkKisoTokuseiSetei.Checked = True
+        Dim path = P("selection.csv")
+        File.Delete(path)
+        Using m As New ModalAnswer(Sub(d) If ModalAnswer.MessageText(d) Is Nothing Then ModalAnswer.ChooseFile(d, path) Else d.Close())
+            f.btnSelSave.PerformClick()
+            Assert.Equal({clsLanguage.LanguageItemList(609)}, m.Messages)
+        End Using
+        Assert.Equal("SELSAVE", File.ReadAllLines(path, Text.Encoding.GetEncoding(932))(0))
+        f.Dispose()
+
+        Dim g As New frmGraph
+        g.Show()
+        Using New ModalAnswer(Sub(d) ModalAnswer.ChooseFile(d, path))
+            g.btnSelInpt.PerformClick()
+        End Using
+        Assert.Equal("Yamada", g.txtKokyakuName.Text)
+        Assert.Equal(2, g.GridKihonData.RowCount)
+        Assert.True(g.chkKisoTokuseiSetei.Checked)
+        Assert.Equal(4, g.GridSyousai.RowCount)
+        g.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Close_AsksAboutAnUnsavedSelection_FromEitherTab()
+        Customer()
+        Dim f = Both()
+        Using m As New ModalAnswer(Sub(d) d.DialogResult = DialogResult.Cancel)
+            f.btnClose.PerformClick()
+            Assert.Equal({clsLanguage.LanguageItemList(615)}, m.Messages)
+        End Using
+        Assert.False(f.IsDisposed)                                       ' Cancel keeps the screen
+        f.TabControl1.SelectedIndex = 1
+        Using m As New ModalAnswer(Sub(d) d.DialogResult = DialogResult.No)
+            Raise(f.btnCloseGrh, "OnClick", EventArgs.Empty)             ' 閉じる on the graph tab
+            Assert.Single(m.Messages)
+        End Using
+        Assert.True(f.IsDisposed)
+    End Sub
+
+End Class
