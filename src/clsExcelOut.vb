@@ -105,6 +105,14 @@ Public Class clsExcelOut
     Private sheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
 
     ''' <summary>
+    ''' COMオブジェクト解放: only what Marshal reports as a COM object is released (a managed
+    ''' Excel stand-in is not one).
+    ''' </summary>
+    Private Shared Sub ReleaseCom(ByVal o As Object)
+        If System.Runtime.InteropServices.Marshal.IsComObject(o) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(o)
+    End Sub
+
+    ''' <summary>
     ''' 測定結果画面にてエクセル出力登録された際の処理
     ''' </summary>
     ''' <param name="gGData">画面の情報</param>
@@ -259,8 +267,8 @@ Public Class clsExcelOut
                 ExcelOutOutputChartProc()
 
                 'COMオブジェクト解放
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheets)
+                ReleaseCom(sheet)
+                ReleaseCom(sheets)
 
                 'Dataシート出力
                 sheets = book.Worksheets
@@ -268,16 +276,16 @@ Public Class clsExcelOut
                 ExcelOutOutputDataProc()
 
                 'COMオブジェクト解放
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheets)
+                ReleaseCom(sheet)
+                ReleaseCom(sheets)
                 'Zahyoシート出力
                 sheets = book.Worksheets
                 sheet = CType(sheets.Item(4), Microsoft.Office.Interop.Excel.Worksheet)
                 ExcelOutOutputZahyoProc()
 
                 'COMオブジェクト解放
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheets)
+                ReleaseCom(sheet)
+                ReleaseCom(sheets)
 
                 'グラフ追加処理
                 ExcelOutOutputChartProc_chartAdd()
@@ -287,10 +295,10 @@ Public Class clsExcelOut
                 book.Close(True)
 
                 'COMオブジェクト解放
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(books)
+                ReleaseCom(book)
+                ReleaseCom(books)
                 app.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
+                ReleaseCom(app)
 
                 ' File.Move throws if the target exists, so an existing file at the chosen path is
                 ' replaced.
@@ -322,22 +330,22 @@ Public Class clsExcelOut
 
             'COMオブジェクト解放
             If sheet IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
+                ReleaseCom(sheet)
             End If
             If sheets IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheets)
+                ReleaseCom(sheets)
             End If
             If book IsNot Nothing Then
                 book.Close(True)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
+                ReleaseCom(book)
             End If
             If books IsNot Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(books)
+                ReleaseCom(books)
             End If
 
             If app IsNot Nothing Then
                 app.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(app)
+                ReleaseCom(app)
             End If
             ret = ""
             Throw
@@ -412,11 +420,11 @@ Public Class clsExcelOut
 			' K7 gets the judge setting text built from the measured rows.
 			crange.Value2 = ExcelOutSokteikiInfoGet()
 
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 		Catch ex As Exception
 
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 			Throw
 		End Try
 
@@ -510,10 +518,10 @@ Public Class clsExcelOut
 
 			crange = CType(sheet.Range("A11:O20"), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = strDataTbl
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 		Catch ex As Exception
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 			Throw
 		End Try
 
@@ -647,10 +655,10 @@ Public Class clsExcelOut
                 crange.Value2 = strDataTbl
             End If
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+            ReleaseCom(crange)
 
         Catch ex As Exception
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 			Throw
 		End Try
@@ -742,7 +750,7 @@ Public Class clsExcelOut
 
 			crange = CType(sheet.Range("A1:D5"), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vBase
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 			'②Head領域出力(2行)
 			vHead(0, 0) = iStCounter 'ST数
@@ -768,7 +776,7 @@ Public Class clsExcelOut
 
 			crange = CType(sheet.Range("F1:H2"), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vHead
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 			'③データ領域について
 			'1行目:STxの基準位置を出力(StYposistion)
@@ -811,7 +819,7 @@ Public Class clsExcelOut
 			' points give A6:F127.
 			crange = CType(sheet.Range("A6:" & Num_RowNum_chg(iStCounter * 2 - 1) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vDatI
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 			iStaXposi = 2
 			iStaYposi = 0
@@ -822,7 +830,7 @@ Public Class clsExcelOut
 			' apart for up to 26 strings.
 			crange = CType(sheet.Range("BA6:" & Num_RowNum_chg(iStCounter * 2 - 1 + 52) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vDatP
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 			iStaXposi = 2
 			iStaYposi = 0
@@ -831,10 +839,10 @@ Public Class clsExcelOut
 			' Offset 104 matches the DA start column; 3 strings end at DF.
 			crange = CType(sheet.Range("DA6:" & Num_RowNum_chg(iStCounter * 2 - 1 + 104) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vDatS
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 
 		Catch ex As Exception
-			System.Runtime.InteropServices.Marshal.ReleaseComObject(crange)
+			ReleaseCom(crange)
 			Throw
 		End Try
 
@@ -1137,23 +1145,23 @@ Public Class clsExcelOut
             '最前面表示
             appnew.Visible = True
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(sheetnew)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(sheetsnew)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(booknew)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(booksnew)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(appnew)
+            ReleaseCom(sheetnew)
+            ReleaseCom(sheetsnew)
+            ReleaseCom(booknew)
+            ReleaseCom(booksnew)
+            ReleaseCom(appnew)
 
         Catch ex As Exception
 
             'エラー時解放
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(sheetnew)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(sheetsnew)
+            ReleaseCom(sheetnew)
+            ReleaseCom(sheetsnew)
             booknew.Close()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(booknew)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(booksnew)
+            ReleaseCom(booknew)
+            ReleaseCom(booksnew)
 
             appnew.Quit()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(appnew)
+            ReleaseCom(appnew)
 
             Throw
         End Try
