@@ -67,7 +67,8 @@ Partial Class dlgCalendar
         Me.GridCalendar.Name = "GridCalendar"
         Me.GridCalendar.ReadOnly = True
         Me.GridCalendar.RowHeadersVisible = False
-        Me.GridCalendar.RowTemplate.Height = 28
+        Me.GridCalendar.ColumnHeadersHeight = 20
+        Me.GridCalendar.RowTemplate.Height = 26
         Me.GridCalendar.ScrollBars = System.Windows.Forms.ScrollBars.None
         Me.GridCalendar.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me.GridCalendar.Size = New System.Drawing.Size(292, 194)

@@ -125,6 +125,7 @@ Public Class ModalAnswer
     Private ReadOnly _answer As Action(Of Form)
     Private ReadOnly _seen As New HashSet(Of Form)
     Public ReadOnly Messages As New List(Of String)
+    Private _failure As Exception
 
     ''' <summary>With no answer, message boxes get their default button and other dialogs Cancel.</summary>
     Public Sub New(Optional answer As Action(Of Form) = Nothing)
@@ -146,11 +147,17 @@ Public Class ModalAnswer
                 Messages.Add(msg)
                 If _answer Is Nothing Then f.DialogResult = DialogResult.OK : f.Close() : Continue For
             End If
-            If _answer IsNot Nothing Then
-                _answer(f)
-            Else
-                f.DialogResult = DialogResult.Cancel
-            End If
+            Try
+                If _answer IsNot Nothing Then
+                    _answer(f)
+                Else
+                    f.DialogResult = DialogResult.Cancel
+                End If
+            Catch ex As Exception
+                ' A failed answer closes the window, so the test fails instead of waiting.
+                _failure = ex
+                f.Close()
+            End Try
         Next
     End Sub
 
@@ -168,5 +175,6 @@ Public Class ModalAnswer
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Stop()
         _timer.Dispose()
+        If _failure IsNot Nothing Then Throw New Exception("answer failed", _failure)
     End Sub
 End Class
