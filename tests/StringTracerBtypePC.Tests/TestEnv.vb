@@ -26,7 +26,7 @@ Public Module TestEnv
 
     ''' <summary>Fresh data root in the given language; masters loaded into frmMain.</summary>
     Public Sub Reset(Optional lang As String = "ja")
-        For Each d In {"DATA", "CSV", "UNKNOWN", "BACKUP", "LANGUAGE", "EXCEL", "STC", "CARD"}
+        For Each d In {"DATA", "CSV", "UNKNOWN", "BACKUP", "LANGUAGE", "EXCEL", "STC", "CARD", "BK"}
             If Directory.Exists(P(d)) Then Directory.Delete(P(d), True)
         Next
         For Each d In {"LANGUAGE", "EXCEL", "STC"}
