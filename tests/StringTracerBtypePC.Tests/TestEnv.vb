@@ -168,6 +168,13 @@ Public Class ModalAnswer
         DirectCast(f.AcceptButton, Button).PerformClick()
     End Sub
 
+    ''' <summary>Picks a folder in a folder browser and presses OK.</summary>
+    Public Shared Sub ChooseFolder(f As Form, path As String)
+        Dim owner = CType(f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), FolderBrowserDialog)
+        owner.SelectedPath = path
+        f.DialogResult = DialogResult.OK
+    End Sub
+
     Public Shared Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
