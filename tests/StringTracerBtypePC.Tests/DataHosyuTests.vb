@@ -31,13 +31,7 @@ Public Class DataHosyuTests
     Public Sub DeletesRegisteredDataByCustomer_AndByDate()
         Dim h = Open()
         h.rdoKokyaku.Checked = True
-        Using New ModalAnswer(Sub(d)
-                                  Dim k = DirectCast(d, dlgKokyaku)
-                                  k.sKokyakuCode = "0001" : k.sKokyakuName = "Yamada"
-                                  k.DialogResult = DialogResult.OK
-                              End Sub)
-            h.btnKokyakuShow.PerformClick()
-        End Using
+        PickCustomer(h.btnKokyakuShow, "0001", "Yamada")
         h.btnDisp.PerformClick()
         Assert.Equal(2, h.GridIchiran.RowCount)
         DeleteTicked(h, 0)
@@ -46,12 +40,7 @@ Public Class DataHosyuTests
         Assert.False(Directory.Exists(P("CSV", "20261210")))                  ' the emptied date folder goes too
 
         ' By date: the records of that day and before.
-        Using New ModalAnswer(Sub(d)
-                                  DirectCast(d, dlgCalendar).sSelectDate = "20261211"
-                                  d.DialogResult = DialogResult.OK
-                              End Sub)
-            h.btnSokuteiShow.PerformClick()
-        End Using
+        PickDate(h.btnSokuteiShow, "20261211")
         h.btnDisp.PerformClick()
         Assert.Equal(1, h.GridIchiran.RowCount)
         Assert.Equal("0930S100.CSV", h.GridIchiran(3, 0).Value)

@@ -13,13 +13,7 @@ Public Class ExcelTests
         Reload()
         Dim f As New frmGraph
         f.Show()
-        Using New ModalAnswer(Sub(d)
-                                  Dim k = DirectCast(d, dlgKokyaku)
-                                  k.sKokyakuCode = "0001" : k.sKokyakuName = "Yamada"
-                                  k.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnKokyakuShow.PerformClick()
-        End Using
+        PickCustomer(f.btnKokyakuShow, "0001", "Yamada")
         f.GridKihon.SelectAll()                                         ' both rows, added by a double-click
         Raise(f.GridKihon, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
         Assert.Equal(2, f.GridKihonData.RowCount)

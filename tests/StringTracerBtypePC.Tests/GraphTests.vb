@@ -16,13 +16,7 @@ Public Class GraphTests
     Private Function OpenWithCustomer() As frmGraph
         Dim f As New frmGraph
         f.Show()
-        Using New ModalAnswer(Sub(d)
-                                  Dim k = DirectCast(d, dlgKokyaku)
-                                  k.sKokyakuCode = "0001" : k.sKokyakuName = "Yamada"
-                                  k.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnKokyakuShow.PerformClick()
-        End Using
+        PickCustomer(f.btnKokyakuShow, "0001", "Yamada")
         Return f
     End Function
 
@@ -119,12 +113,7 @@ Public Class GraphTests
         Reload()
         Dim f As New frmGraph
         f.Show()
-        Using New ModalAnswer(Sub(d)
-                                  DirectCast(d, dlgCalendar).sSelectDate = "20261202"
-                                  d.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnKeisokuShow.PerformClick()
-        End Using
+        PickDate(f.btnKeisokuShow, "20261202")
         Assert.Equal(1, f.GridKihon.RowCount)                            ' the measurements of that day
         Assert.Equal("1100S200.CSV", f.GridKihon.Rows(0).Cells(6).Value)
 

@@ -15,12 +15,7 @@ Public Class InputCsvTests
     Private Function Open(cardRoot As String) As frmInputCSV
         Dim f As New frmInputCSV
         f.Show()
-        Using New ModalAnswer(Sub(d)
-                                  DirectCast(d, dlgDrive).pSetDrive = cardRoot
-                                  d.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnDriveSel.PerformClick()
-        End Using
+        PickDrive(f.btnDriveSel, cardRoot)
         Return f
     End Function
 

@@ -14,23 +14,10 @@ Public Class MaintenanceTests
         Return f
     End Function
 
-    Private Sub Pick(f As frmMaintenance, code As String, name As String)
-        Using New ModalAnswer(Sub(d)
-                                  If TypeOf d Is dlgKokyaku Then
-                                      DirectCast(d, dlgKokyaku).sKokyakuCode = code : DirectCast(d, dlgKokyaku).sKokyakuName = name
-                                  Else
-                                      DirectCast(d, dlgKokyakuEN).sKokyakuCode = code : DirectCast(d, dlgKokyakuEN).sKokyakuName = name
-                                  End If
-                                  d.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnKokyaku.PerformClick()
-        End Using
-    End Sub
-
     <Fact>
     Public Sub Customer_PickNewSaveUpdateDelete()
         Dim f = Open()
-        Pick(f, "0001", "Yamada")
+        PickCustomer(f.btnKokyaku, "0001", "Yamada")
         Assert.Equal("ﾔﾏﾀﾞ", f.txtNameKana.Text)
         Assert.Equal("0.005", f.txtTanrakuKok.Text)                    ' the model's coefficients
 
@@ -44,17 +31,17 @@ Public Class MaintenanceTests
         Assert.Equal(clsLanguage.LanguageItemList(188), f.lblMsgKok.Text)
         Assert.Contains(ReadLines(P("DATA", "USER.CSV")), Function(l) l.StartsWith("""0003"",""Suzuki"",""ｽｽﾞｷ"""))
 
-        Pick(f, "0003", "Suzuki")
+        PickCustomer(f.btnKokyaku, "0003", "Suzuki")
         f.txtKokyakuName.Text = "Suzuki Ichiro"
         f.btnSave.PerformClick()
         Assert.Equal(3, ReadLines(P("DATA", "USER.CSV")).Length)
         Assert.Contains(ReadLines(P("DATA", "USER.CSV")), Function(l) l.StartsWith("""0003"",""Suzuki Ichiro"""))
 
-        Pick(f, "0001", "Yamada")
+        PickCustomer(f.btnKokyaku, "0001", "Yamada")
         f.btnDelete.PerformClick()
         f.btnSave.PerformClick()
         Assert.Equal(clsLanguage.LanguageItemList(181), f.lblMsgKok.Text)   ' has measurements
-        Pick(f, "0003", "Suzuki Ichiro")
+        PickCustomer(f.btnKokyaku, "0003", "Suzuki Ichiro")
         f.btnDelete.PerformClick()
         Using m As New ModalAnswer(Sub(d) d.DialogResult = DialogResult.Yes)
             f.btnSave.PerformClick()
@@ -89,7 +76,7 @@ Public Class MaintenanceTests
     <Fact>
     Public Sub Customer_InEnglish_UsesTheAToZPicker()
         Dim f = Open("en")
-        Pick(f, "0002", "Sato")
+        PickCustomer(f.btnKokyaku, "0002", "Sato")
         Assert.Equal("0002", f.txtKokyakuCode.Text)
         Assert.False(f.txtNameKana.Visible)
         f.txtKokyakuName.Text = "Sato Jiro"

@@ -12,31 +12,16 @@ Public Class OutPutCsvTests
         Reload()
         Dim f As New frmOutPutCsv
         f.Show()
-        Using New ModalAnswer(Sub(d)
-                                  Dim k = DirectCast(d, dlgKokyaku)
-                                  k.sKokyakuCode = "0001" : k.sKokyakuName = "Yamada"
-                                  k.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnKokyaku.PerformClick()
-        End Using
+        PickCustomer(f.btnKokyaku, "0001", "Yamada")
         f.btnDisp.PerformClick()
         Return f
     End Function
-
-    Private Sub ChooseCard(f As frmOutPutCsv)
-        Using New ModalAnswer(Sub(d)
-                                  DirectCast(d, dlgDrive).pSetDrive = P("CARD") & Path.DirectorySeparatorChar
-                                  d.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnDriveSel.PerformClick()
-        End Using
-    End Sub
 
     <Fact>
     Public Sub ListsTheCustomersFiles_AndWritesTheTickedOnesToTheCard()
         Dim f = Open()
         Assert.Equal(2, f.GridIchiran.RowCount)
-        ChooseCard(f)
+        PickDrive(f.btnDriveSel, P("CARD") & Path.DirectorySeparatorChar)
         f.GridIchiran(1, 1).Value = True
         f.btnOutputCSV.PerformClick()
         Assert.Equal(clsLanguage.LanguageItemList(70), f.lblMsg.Text)
@@ -50,7 +35,7 @@ Public Class OutPutCsvTests
         Dim f = Open()
         f.btnOutputCSV.PerformClick()
         Assert.Equal(clsLanguage.LanguageItemList(67), f.lblMsg.Text)
-        ChooseCard(f)
+        PickDrive(f.btnDriveSel, P("CARD") & Path.DirectorySeparatorChar)
         f.btnOutputCSV.PerformClick()
         Assert.Equal(clsLanguage.LanguageItemList(617), f.lblMsg.Text)
         File.Delete(P("CSV", "20261210", "1000S100.CSV"))

@@ -62,6 +62,40 @@ Public Module TestEnv
         Return File.ReadAllLines(path, Encoding.UTF8)
     End Function
 
+    ''' <summary>Presses a button that opens the customer picker of the current language, and picks a customer.</summary>
+    Public Sub PickCustomer(button As Button, code As String, name As String)
+        Using New ModalAnswer(Sub(d)
+                                  If TypeOf d Is dlgKokyaku Then
+                                      DirectCast(d, dlgKokyaku).sKokyakuCode = code : DirectCast(d, dlgKokyaku).sKokyakuName = name
+                                  Else
+                                      DirectCast(d, dlgKokyakuEN).sKokyakuCode = code : DirectCast(d, dlgKokyakuEN).sKokyakuName = name
+                                  End If
+                                  d.DialogResult = DialogResult.OK
+                              End Sub)
+            button.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>Presses a button that opens dlgCalendar, and picks a day.</summary>
+    Public Sub PickDate(button As Button, day As String)
+        Using New ModalAnswer(Sub(d)
+                                  DirectCast(d, dlgCalendar).sSelectDate = day
+                                  d.DialogResult = DialogResult.OK
+                              End Sub)
+            button.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>Presses a button that opens dlgDrive, and picks a drive root.</summary>
+    Public Sub PickDrive(button As Button, root As String)
+        Using New ModalAnswer(Sub(d)
+                                  DirectCast(d, dlgDrive).pSetDrive = root
+                                  d.DialogResult = DialogResult.OK
+                              End Sub)
+            button.PerformClick()
+        End Using
+    End Sub
+
     ''' <summary>Raises a control's event as the user's input would, through its protected On... method.</summary>
     Public Sub Raise(c As Control, method As String, args As EventArgs)
         c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(c, {args})

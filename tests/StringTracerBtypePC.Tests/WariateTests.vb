@@ -11,13 +11,7 @@ Public Class WariateTests
         Reload()
         Dim f As New frmWariate
         f.Show()
-        Using New ModalAnswer(Sub(d)
-                                  Dim k = DirectCast(d, dlgKokyaku)
-                                  k.sKokyakuCode = "0001" : k.sKokyakuName = "Yamada"
-                                  k.DialogResult = DialogResult.OK
-                              End Sub)
-            f.btnKokyaku.PerformClick()
-        End Using
+        PickCustomer(f.btnKokyaku, "0001", "Yamada")
         Return f
     End Function
 
