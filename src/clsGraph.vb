@@ -468,7 +468,8 @@ Public Class clsGraph
             Dim fNisya As Single = csvData.tData(csvData.iDtCnt - 2).fData((iStIdx * 4) + 2)
             Dim fOndo As Single = csvData.tData(csvData.iDtCnt - 1).fData((iStIdx * 4) + 3)
 
-            If fNisya = sNg Or fNisya <= 0 Then
+            ' The -99.9 marker of a value that was not a number is below 0 as well.
+            If fNisya <= 0 Then
                 iStCode = iStCode Or &H1
             End If
             If fOndo = sNg Then
