@@ -504,6 +504,14 @@ Public Class clsGraph
                 dVlt(iDNum) = dV1 - PanelInf.fTyokuretu * (dCrt(iDNum) - dI1) - PanelInf.fKyokusen * dCrt(iDNum) * dT + PanelInf.fKaihou * dT
             Next iDNum
 
+            ' The correction lifts every current, so the end points leave the axes: point 0 is
+            ' moved along the line to its neighbour onto I = 0 (Voc), the last point onto V = 0 (Isc).
+            Dim iL As Integer = csvData.iDtCnt - 1
+            dVlt(0) = dVlt(0) - dCrt(0) * (dVlt(1) - dVlt(0)) / (dCrt(1) - dCrt(0))
+            dCrt(0) = 0
+            dCrt(iL) = dCrt(iL) - dVlt(iL) * (dCrt(iL) - dCrt(iL - 1)) / (dVlt(iL) - dVlt(iL - 1))
+            dVlt(iL) = 0
+
         Catch ex As Exception
             Throw
         End Try

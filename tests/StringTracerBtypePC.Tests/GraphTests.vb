@@ -57,8 +57,8 @@ Public Class GraphTests
         Assert.Equal(8, f.chaStDetail.Series.Where(Function(s) s.Points.Count > 0).Count())   ' I-V and STC
 
         f.chkKihonDataSetei.Checked = False                              ' the list shows the STC values
-        Assert.Equal("9.90", f.GridSyousai.Rows(0).Cells(4).Value)       ' 8 + 8*(1000/800-1) + 0.005*(25-45)
-        Assert.Equal("8.76", f.GridSyousai.Rows(2).Cells(4).Value)       ' 8 + 8*(1000/900-1) + 0.005*(25-50)
+        Assert.Equal("9.91", f.GridSyousai.Rows(0).Cells(4).Value)       ' 8 + 8*(1000/800-1) + 0.005*(25-45) at 1.9 V, carried to V = 0
+        Assert.Equal("8.78", f.GridSyousai.Rows(2).Cells(4).Value)       ' 8 + 8*(1000/900-1) + 0.005*(25-50) at 3.0 V, carried to V = 0
         Assert.Equal("0", f.GridSyousai.Rows(0).Cells(12).Value)
         f.Dispose()
     End Sub
@@ -73,15 +73,26 @@ Public Class GraphTests
         Dim csv As New clsDefine.CsvData
         Assert.True(gra.csvSokteiDatRead(csv, "S1", "20261201", "1000S100.CSV"))
         Dim g = 800.0, t = 45.0, isc1 = csv.tData(9).fData(0)
+        Dim v2(9), i2(9) As Double
         For j = 0 To 9
             Dim i1 As Double = csv.tData(j).fData(0), v1 As Double = csv.tData(j).fData(1)
-            Dim i2 = i1 + isc1 * (1000 / g - 1) + CSng(stc.Tanraku) * (25 - t)
-            Dim v2 = v1 - CSng(stc.Tyokuretu) * (i2 - i1) - CSng(stc.Kyokusen) * i2 * (25 - t) + CSng(stc.Kaihou) * (25 - t)
+            i2(j) = i1 + isc1 * (1000 / g - 1) + CSng(stc.Tanraku) * (25 - t)
+            v2(j) = v1 - CSng(stc.Tyokuretu) * (i2(j) - i1) - CSng(stc.Kyokusen) * i2(j) * (25 - t) + CSng(stc.Kaihou) * (25 - t)
+        Next
+        ' The end points are moved along the converted curve onto the axes.
+        Dim voc = v2(0) - i2(0) * (v2(1) - v2(0)) / (i2(1) - i2(0))
+        Dim isc = i2(9) - v2(9) * (i2(9) - i2(8)) / (v2(9) - v2(8))
+        v2(0) = voc : i2(0) = 0 : v2(9) = 0 : i2(9) = isc
+        For j = 0 To 9
             Dim x As Single, y As Single
             gra.RefKizZahyo(0, j, x, y)
-            Assert.Equal(CSng(v2), x, 3)
-            Assert.Equal(CSng(i2), y, 3)
+            Assert.Equal(CSng(v2(j)), x, 3)
+            Assert.Equal(CSng(i2(j)), y, 3)
         Next
+        f.chkKisoTokuseiSetei.Checked = True
+        f.chkKihonDataSetei.Checked = False                              ' the list shows the STC values
+        Assert.Equal(voc.ToString("F1"), f.GridSyousai.Rows(0).Cells(5).Value)
+        Assert.Equal(isc.ToString("F2"), f.GridSyousai.Rows(0).Cells(4).Value)
         Assert.Equal(10, gra.RefKizZahyoPtNum(0))
         f.Dispose()
     End Sub
