@@ -9,10 +9,10 @@ Public Class clsDataAccess
     Public LastErrInf As String = Nothing
     Public ErrMsg As String = Nothing
     ''' <summary>
-    ''' This field is never assigned in this class. It serves only as the starting value for the
-    ''' customer lookups.
+    ''' This field is never assigned in this class. It serves as the blank customer of the
+    ''' customer lookups, whose texts the lists show and sort by.
     ''' </summary>
-    Private cKokyakuData As KOKYAKU = Nothing
+    Private cKokyakuData As KOKYAKU = New KOKYAKU With {.sKokyakuName = "", .sKanaName = "", .sPanelKata = "", .sPanelMaker = ""}
 
     Public Function SetSokuteiTbl(ByRef sArrSokutei As ArrayList) As Boolean
         ' The DATA folder sits one level above the startup folder. The list is cleared before
@@ -349,7 +349,7 @@ Public Class clsDataAccess
 
             If bCondition Then
                 ' The customer lookup below stops at the first customer whose number equals the
-                ' record's sCode.
+                ' record's sCode. With no such customer, the customer fields stay blank.
                 tKokyaktuInf = cKokyakuData
                 '顧客情報検索
                 For iKokyaku = 0 To (sArrKokyaku.Count - 1)
@@ -358,6 +358,7 @@ Public Class clsDataAccess
                         Exit For
                     End If
                 Next iKokyaku
+                If iKokyaku = sArrKokyaku.Count Then tKokyaktuInf = cKokyakuData
 
                 ReDim Preserve tKeisoku(iRow)
 
@@ -439,6 +440,7 @@ Public Class clsDataAccess
                         Exit For
                     End If
                 Next iKokyaku
+                If iKokyaku = sArrKokyaku.Count Then tKokyaktuInf = cKokyakuData
 
                 ReDim Preserve tKeisoku(iRow)
 

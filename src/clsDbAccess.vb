@@ -12,7 +12,7 @@ Public Class clsDbAccess
     Public LastErrInf As String
     Public ErrMsg As String = ""
 
-    Dim poSQLCol As Collection
+    Dim poSQLCol As New Collection
 
     Dim poOleDa As OleDbDataAdapter
     Dim poOLeCon As OleDbConnection
@@ -56,8 +56,7 @@ Public Class clsDbAccess
             GetDataSet = True
         Catch ex As Exception
             LastErrInf = ex.ToString
-            ' The message carries the whole connection string, including any credentials in it.
-            ErrMsg = "ＤＢ接続時エラー発生 : " & DbConnectionStr
+            ErrMsg = "ＤＢ接続時エラー発生"
         End Try
 
     End Function
@@ -116,7 +115,11 @@ Public Class clsDbAccess
             poOleTrn.Commit()
             poOLeCon.Close()
         Catch ex As Exception
-            If poOleTrn IsNot Nothing Then poOleTrn.Rollback()
+            ' A broken connection has already ended the transaction, and its Rollback throws.
+            Try
+                If poOleTrn IsNot Nothing Then poOleTrn.Rollback()
+            Catch
+            End Try
             poOLeCon.Close()
             LastErrInf = ex.ToString
             ' lCount is 0 if Open fails and Count + 1 after the loop ends. With 3 queued
@@ -172,7 +175,11 @@ Public Class clsDbAccess
             poSCCon.Close()
 
         Catch ex As Exception
-            If poSCTrn IsNot Nothing Then poSCTrn.Rollback()
+            ' A broken connection has already ended the transaction, and its Rollback throws.
+            Try
+                If poSCTrn IsNot Nothing Then poSCTrn.Rollback()
+            Catch
+            End Try
             poSCCon.Close()
             LastErrInf = ex.ToString
             If i >= 1 AndAlso i <= poSQLCol.Count Then
@@ -218,7 +225,11 @@ Public Class clsDbAccess
             poSCCon.Close()
 
         Catch ex As Exception
-            If poSCTrn IsNot Nothing Then poSCTrn.Rollback()
+            ' A broken connection has already ended the transaction, and its Rollback throws.
+            Try
+                If poSCTrn IsNot Nothing Then poSCTrn.Rollback()
+            Catch
+            End Try
             poSCCon.Close()
             LastErrInf = ex.ToString
             ErrMsg = "ＤＢ更新エラー : " & sSql & " : " & ex.ToString

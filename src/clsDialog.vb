@@ -59,7 +59,12 @@ Public Class clsDialog
                 ' VolumeLabel throws on a drive that is not ready, such as an empty optical drive,
                 ' so a language text takes its place.
                 If Drv.IsReady Then
-                    sNmeARR(iCouDrv) = Drv.VolumeLabel
+                    ' A label that cannot be read, as on a drive without access, takes the same text.
+                    Try
+                        sNmeARR(iCouDrv) = Drv.VolumeLabel
+                    Catch ex As Exception
+                        sNmeARR(iCouDrv) = clsLanguage.LanguageItemList(456)
+                    End Try
                 Else
                     sNmeARR(iCouDrv) = clsLanguage.LanguageItemList(456)
                 End If
@@ -71,10 +76,11 @@ Public Class clsDialog
         End Try
 
         ' iCouDrv counts the drives added. With none, nothing is selected and the call returns
-        ' False.
+        ' False. Otherwise sSetPath gets the first drive, which is the one selected.
+        cmbDrive.EndUpdate()
         If iCouDrv > 0 Then                       ' リストが取得できたとき
-            cmbDrive.EndUpdate()
             cmbDrive.SelectedIndex = 0
+            sSetPath = sDrvARR(0)
             dlgDrive = True
         End If
 

@@ -109,7 +109,7 @@ Public Class clsExcelOut
     ''' Excel stand-in is not one).
     ''' </summary>
     Private Shared Sub ReleaseCom(ByVal o As Object)
-        If System.Runtime.InteropServices.Marshal.IsComObject(o) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(o)
+        If o IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(o) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(o)
     End Sub
 
     ''' <summary>
@@ -299,6 +299,8 @@ Public Class clsExcelOut
                 ReleaseCom(books)
                 app.Quit()
                 ReleaseCom(app)
+                ' Cleared, so a later export that fails early does not close released objects.
+                sheet = Nothing : sheets = Nothing : book = Nothing : books = Nothing : app = Nothing
 
                 ' File.Move throws if the target exists, so an existing file at the chosen path is
                 ' replaced.
@@ -795,8 +797,8 @@ Public Class clsExcelOut
 			For iStCounter = 0 To grdGridSyosai.RowCount - 1
                 'Start座標設定
                 vDatP(iStaXposi - 1, iStCounter * 2 + iStaYposi) = "【P-V特性】ST" & (iStCounter + 1).ToString
-				vDatP(iStaXposi, iStCounter * 2 + iStaYposi) = "電流"
-				vDatP(iStaXposi, iStCounter * 2 + 1 + iStaYposi) = "電力"
+				vDatP(iStaXposi, iStCounter * 2 + iStaYposi) = "電力"
+				vDatP(iStaXposi, iStCounter * 2 + 1 + iStaYposi) = "電圧"
 			Next
 
 			iStaXposi = 1
@@ -1156,11 +1158,11 @@ Public Class clsExcelOut
             'エラー時解放
             ReleaseCom(sheetnew)
             ReleaseCom(sheetsnew)
-            booknew.Close()
+            If booknew IsNot Nothing Then booknew.Close()
             ReleaseCom(booknew)
             ReleaseCom(booksnew)
 
-            appnew.Quit()
+            If appnew IsNot Nothing Then appnew.Quit()
             ReleaseCom(appnew)
 
             Throw

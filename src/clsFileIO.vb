@@ -193,9 +193,9 @@ Public Class clsFileIO
             'コピー元のディレクトリにあるサブディレクトリに対して再帰的に呼び出す
             Dim sDir As String
             For Each sDir In Directory.GetDirectories(sDirFrom)
-                ' Each subfolder is copied by a recursive call, and a failure there shows its own
-                ' message box.
-                pfCopyDir(sDir, sDirTo & Path.GetFileName(sDir))
+                ' Each subfolder is copied by a recursive call. A failure there shows its own
+                ' message box and ends this copy with False.
+                If pfCopyDir(sDir, sDirTo & Path.GetFileName(sDir)) = False Then Return bRet
             Next
 
             bRet = True
@@ -341,10 +341,11 @@ Public Class clsFileIO
 
         bRet = False
 
+        Dim sr As TextFieldParser = Nothing
         Try
             ' Measurement files are read as Shift-JIS (code page 932), while the list files are
             ' read as UTF-8.
-            Dim sr As New TextFieldParser(csvFileName, _
+            sr = New TextFieldParser(csvFileName, _
                     System.Text.Encoding.GetEncoding(932))
 
             sr.TextFieldType = FieldType.Delimited
@@ -483,6 +484,9 @@ ExitWhile:
         Catch ex As System.Exception
             Windows.Forms.MessageBox.Show(ex.Message)
         Finally
+            If sr IsNot Nothing Then
+                sr.Close()
+            End If
 
         End Try
 
@@ -507,8 +511,9 @@ ExitWhile:
 
         Dim nLine As Integer
 
+        Dim sr As TextFieldParser = Nothing
         Try
-            Dim sr As New TextFieldParser(csvFileName, _
+            sr = New TextFieldParser(csvFileName, _
                     System.Text.Encoding.UTF8)
 
             sr.TextFieldType = FieldType.Delimited
@@ -594,10 +599,23 @@ ExitWhile:
         Catch ex As System.Exception
             Windows.Forms.MessageBox.Show(ex.Message)
         Finally
+            If sr IsNot Nothing Then
+                sr.Close()
+            End If
 
         End Try
 
         Return bRet
+    End Function
+
+    ''' <summary>
+    ''' ダブルクォートを二重にして、"..." の中に置けるようにする
+    ''' </summary>
+    Private Function CsvText(ByVal sValue As String) As String
+        If sValue Is Nothing Then
+            Return sValue
+        End If
+        Return sValue.Replace("""", """""")
     End Function
 
     ''' <summary>
@@ -649,16 +667,16 @@ ExitWhile:
                         ' Each element must be the structure that matches sType, or the cast
                         ' fails.
                         csvMk = csvData(nLine)
-                        ' Every value is wrapped in double quotes and followed by a comma. Each
-                        ' line therefore ends with a comma and reads back with one extra empty
-                        ' field.
-                        sTextLine = sTextLine + """" + csvMk.sPanelMaker + ""","
-                        sTextLine = sTextLine + """" + csvMk.sPanelMakerName + ""","
+                        ' Every value is wrapped in double quotes, with its own double quotes
+                        ' doubled, and followed by a comma. Each line therefore ends with a comma
+                        ' and reads back with one extra empty field.
+                        sTextLine = sTextLine + """" + CsvText(csvMk.sPanelMaker) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvMk.sPanelMakerName) + ""","
                     Case "PL"
                         Dim csvPa As New clsDefine.PANEL
                         csvPa = csvData(nLine)
-                        sTextLine = sTextLine + """" + csvPa.sPanelKata + ""","
-                        sTextLine = sTextLine + """" + csvPa.sPanelMaker + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvPa.sPanelKata) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvPa.sPanelMaker) + ""","
                         sTextLine = sTextLine + """" + csvPa.fTanraku.ToString + ""","
                         sTextLine = sTextLine + """" + csvPa.fKaihou.ToString + ""","
                         sTextLine = sTextLine + """" + csvPa.fTyokuretu.ToString + ""","
@@ -666,27 +684,27 @@ ExitWhile:
                     Case "KO"
                         Dim csvKo As New clsDefine.KOKYAKU
                         csvKo = csvData(nLine)
-                        sTextLine = sTextLine + """" + csvKo.sKokyakuNo + ""","
-                        sTextLine = sTextLine + """" + csvKo.sKokyakuName + ""","
-                        sTextLine = sTextLine + """" + csvKo.sKanaName + ""","
-                        sTextLine = sTextLine + """" + csvKo.sSetti + ""","
-                        sTextLine = sTextLine + """" + csvKo.sYuubin + ""","
-                        sTextLine = sTextLine + """" + csvKo.sJyuusyo + ""","
-                        sTextLine = sTextLine + """" + csvKo.sTel1 + ""","
-                        sTextLine = sTextLine + """" + csvKo.sTel2 + ""","
-                        sTextLine = sTextLine + """" + csvKo.sMail + ""","
-                        sTextLine = sTextLine + """" + csvKo.sPanelMaker + ""","
-                        sTextLine = sTextLine + """" + csvKo.sPanelKata + ""","
-                        sTextLine = sTextLine + """" + csvKo.sPawakonMaker + ""","
-                        sTextLine = sTextLine + """" + csvKo.sTourokubi + ""","
-                        sTextLine = sTextLine + """" + csvKo.sSettibi + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sKokyakuNo) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sKokyakuName) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sKanaName) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sSetti) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sYuubin) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sJyuusyo) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sTel1) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sTel2) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sMail) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sPanelMaker) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sPanelKata) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sPawakonMaker) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sTourokubi) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvKo.sSettibi) + ""","
                     Case "SO"
                         Dim csvSo As New clsDefine.KEISOKU_DATA
                         csvSo = csvData(nLine)
-                        sTextLine = sTextLine + """" + csvSo.sCode + ""","
-                        sTextLine = sTextLine + """" + csvSo.sKeisokubi + ""","
-                        sTextLine = sTextLine + """" + csvSo.sFileName + ""","
-                        sTextLine = sTextLine + """" + csvSo.sSyubetu + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvSo.sCode) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvSo.sKeisokubi) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvSo.sFileName) + ""","
+                        sTextLine = sTextLine + """" + CsvText(csvSo.sSyubetu) + ""","
                 End Select
                 sTextTotal = sTextTotal + sTextLine + vbCrLf
             Next
@@ -758,8 +776,9 @@ ExitWhile:
     Public Function pfReadStcData(ByVal csvFileName As String, ByRef csvData As clsSTCDataList) As Boolean
         Dim bRet As Boolean = False
 
+        Dim parser As TextFieldParser = Nothing
         Try
-            Dim parser As New TextFieldParser(csvFileName, Encoding.GetEncoding(932))
+            parser = New TextFieldParser(csvFileName, Encoding.GetEncoding(932))
             Dim fields As String()
             Dim iCnt As Integer
 
@@ -801,6 +820,10 @@ ExitWhile:
 
         Catch ex As System.Exception
             Windows.Forms.MessageBox.Show(ex.Message)
+        Finally
+            If parser IsNot Nothing Then
+                parser.Close()
+            End If
 
         End Try
 

@@ -79,9 +79,13 @@ Public Class clsInterpolation
         Dim wOutputIndex As Integer
 
         wOutputIndex = 0
-        ' Only stored points 72 and 73 are used, so at least 74 original points must be loaded.
-        ' The output arrays need room for iMagnif + 1 entries from index 0.
-        Call Interpolation2Itemt(72, 73, wOutputIndex, Ot_fConvX, Ot_fConvY)
+        ' Each pair of neighbouring points is one segment, and each segment starts on the end
+        ' point of the one before it. The output arrays need room for InterpolationCalZhyoNum
+        ' entries from index 0.
+        Dim wIndex As Integer
+        For wIndex = 0 To iOrigZahyoNum - 2
+            Call Interpolation2Itemt(wIndex, wIndex + 1, wOutputIndex, Ot_fConvX, Ot_fConvY)
+        Next
 
     End Sub
 

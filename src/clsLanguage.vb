@@ -46,7 +46,7 @@ Public Class clsLanguage
 
         Dim mnClassC As ManagementClass
         mnClassC = New ManagementClass("Win32_OperatingSystem")
-        mnClassC.GetInstances()
+        mnClassC.GetInstances().Dispose()
 
         Dim mnObjC As ManagementObject = New ManagementObject
         Dim rt As Boolean = True
@@ -127,6 +127,7 @@ Public Class clsLanguage
             rt = False
         Finally
             mnObjC.Dispose()
+            mnClassC.Dispose()
         End Try
 
         Return rt

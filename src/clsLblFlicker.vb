@@ -18,6 +18,8 @@ Public Class clsLblFlicker
             _StaDispEn = False
             _lblFlickerLb = lbl
             _lblFlickerLb.Text = ""
+            ' The label is redrawn every 500 ms, which makes the blink.
+            _timer = New Threading.Timer(AddressOf TimerCallBackEvent, Nothing, 0, 500)
 
 
         Catch ex As Exception
@@ -111,6 +113,7 @@ Public Class clsLblFlicker
                 Call Application.DoEvents()
             End If
             _StaOld = bStaCha
+            Call TimerCtrl(bStaCha)
             ' Only whether sMsg is empty is kept; the text shown always comes from language items
             ' 577 and 578. A Nothing sMsg throws here.
             If sMsg.Equals("") Then

@@ -1159,9 +1159,12 @@ Public Class clsSqlmdl
 
                     p_fs = New System.IO.FileStream(sPath & sDate & "\" & sName, System.IO.FileMode.CreateNew)
                     p_bw = New System.IO.BinaryWriter(p_fs)
-                    p_bw.Write(ds.Tables(0).Rows(i)("ＣＳＶファイル"))
-                    p_bw.Close()
-                    p_fs.Close()
+                    Try
+                        p_bw.Write(ds.Tables(0).Rows(i)("ＣＳＶファイル"))
+                    Finally
+                        p_bw.Close()
+                        p_fs.Close()
+                    End Try
                     p_fs = Nothing
                     p_bw = Nothing
                 Next

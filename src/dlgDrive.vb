@@ -45,7 +45,12 @@ Public Class dlgDrive
                 ' VolumeLabel is read only on ready drives, because reading it on a drive that is
                 ' not ready throws an IOException.
                 If sItem.IsReady = True Then
-                    sName(iCnt) = sItem.VolumeLabel
+                    ' A label that cannot be read, as on a drive without access, takes the same text.
+                    Try
+                        sName(iCnt) = sItem.VolumeLabel
+                    Catch ex As Exception
+                        sName(iCnt) = CStr(clsLanguage.LanguageItemList(456))
+                    End Try
                 Else
                     sName(iCnt) = CStr(clsLanguage.LanguageItemList(456))
                 End If
@@ -58,8 +63,8 @@ Public Class dlgDrive
 
         End Try
 
+        cmbDrive.EndUpdate()
         If iCnt > 0 Then
-            cmbDrive.EndUpdate()
             ' iCnt is the number of listed drives, so this preselects the last one.
             cmbDrive.SelectedIndex = iCnt - 1
         End If

@@ -7,7 +7,7 @@ Public Class dlgKokyaku
 
     Private sArrLst As New clsKokyakuList
 
-    Private iSelectionIndex As Integer
+    Private iSelectionIndex As Integer = -1
 
     Public Sub New()
 
@@ -57,7 +57,7 @@ Public Class dlgKokyaku
 
     End Sub
 
-    Private Sub TabList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.Click
+    Private Sub TabList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.SelectedIndexChanged
 
         Dim iTab As Integer
         Dim lst As New ListBox
@@ -95,6 +95,7 @@ Public Class dlgKokyaku
         End Select
 
         sArrLst.Clear()
+        iSelectionIndex = -1
         If oDat.GetKokyakuName(iTab, sArrLst, frmMain.sArrKokyaku) Then
             Call setListItem(lst, sArrLst)
         End If
@@ -163,7 +164,7 @@ Public Class dlgKokyaku
         ' SelectedIndex is -1 when nothing is selected, for example while a list is being cleared,
         ' so that case leaves the stored code and name as they are.
         If lst.SelectedIndex >= 0 Then
-            ' sArrLst is reloaded on every tab click and filled in the same order as the list
+            ' sArrLst is reloaded on every tab change and filled in the same order as the list
             ' items, so the list index points at the matching entry in sArrLst.
             sKokyakuCode = sArrLst.Item(lst.SelectedIndex).KokyakuNo
             sKokyakuName = sArrLst.Item(lst.SelectedIndex).KokyakuName

@@ -9,7 +9,7 @@ Public Class dlgKokyakuEN
   ''' a list box index is used directly as an index into it.
   ''' </summary>
   Private sArrLst As New clsKokyakuList
-  Private iSelectionIndex As Integer
+  Private iSelectionIndex As Integer = -1
 
   Public Sub New()
     InitializeComponent()
@@ -75,7 +75,7 @@ Public Class dlgKokyakuEN
 
 #Region "TabList Click Event"
 
-  Private Sub TabList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.Click
+  Private Sub TabList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.SelectedIndexChanged
     Dim iTablePos As Integer
     Dim objLst As New ListBox
 
@@ -145,6 +145,7 @@ Public Class dlgKokyakuEN
     End Select
 
     sArrLst.Clear()
+    iSelectionIndex = -1
     ' 客先名の取得
     If DAController.GetKokyakuNameEN(iTablePos, sArrLst, frmMain.sArrKokyaku) = True Then
       ' ListBoxの削除と値の追加

@@ -279,16 +279,18 @@ Public Class frmDataHosyu
         If (resDLG = DialogResult.OK) AndAlso (sKokyakuName.Trim <> String.Empty) Then
             lblKokyakuName.Text = sKokyakuName
             lblKokyakuCode.Text = sKokyakuCode
-            KokyakuInfo.sKokyakuNo = lblKokyakuName.Text
+            KokyakuInfo.sKokyakuNo = lblKokyakuCode.Text
             '顧客情報取得
             If objDataAcc.GetKokyakuInfo(KokyakuInfo, frmMain.sArrKokyaku) = False Then
                 Call MsgOut(Me.lblMsg, "ERR", CStr(clsLanguage.LanguageItemList(393)))    '顧客情報が取得できません
+            Else
+                Call MsgOut(Me.lblMsg, "INFO", CStr(clsLanguage.LanguageItemList(392)))    '顧客選択完了です
             End If
         End If
 
-        Call MsgOut(Me.lblMsg, "INFO", CStr(clsLanguage.LanguageItemList(392)))    '顧客選択完了です
-
         'リソース解放
+        dlgLang.Dispose()
+        dlgLangEN.Dispose()
         dlgLang = Nothing
         objDataAcc = Nothing
         dlgLangEN = Nothing
@@ -788,6 +790,7 @@ LabelClose:
                 'データベース削除
                 If objDataAcc.DeleteKeisokuKanri(strSokuteibi, strDir, strName, frmMain.sArrSokutei) = False Then
                     sErrMsg = CStr(clsLanguage.LanguageItemList(407) & strSokuteibi & "," & strDir & "," & strName)     '測定管理データの削除に失敗しました
+                    Call MsgOut(Me.lblMsg, "ERR", sErrMsg)
                     GoTo LabelClose
                 End If
 
@@ -983,7 +986,7 @@ LabelClose:
             strBackupName = strBackupPath & "\" & Me.txtBackupFile.Text
 
             'バックアップフォルダが存在したらエラー
-            If objFileIO.pfCheckDir(strBackupName) = True Then
+            If Me.txtBackupFile.Text.Trim <> "" AndAlso objFileIO.pfCheckDir(strBackupName) = True Then
                 Call MsgOut(Me.lblBackupMsg, "ERR", CStr(clsLanguage.LanguageItemList(419)))  '同一のバックアップファイルが存在します
                 GoTo LabelClose
             End If

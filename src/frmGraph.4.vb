@@ -739,6 +739,8 @@ Partial Public Class frmGraph
 
                     Else
                         csvKihon.sDtType = ""
+                        ' The half-filled row goes again, so the next record takes its place.
+                        .Rows.RemoveAt(iCount)
                         MsgOut(lblMsg, "ERR", clsLanguage.LanguageItemList(333) & tSelectKihon.sKeisokubi & "/" & tSelectKihon.sFileName & "")
 
                         Return

@@ -378,6 +378,9 @@ Partial Public Class frmGraph
             Dim imax As Integer
             Dim delta As Single
 
+            ' With no data the minimum keeps its starting value of 99999.9, above the maximum of
+            ' 0, and the axis then runs from 0 to one step.
+            If min > max Then min = max
             maxconv = Math.Ceiling(max)
             minconv = Math.Floor(min)
 

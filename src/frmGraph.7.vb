@@ -409,6 +409,9 @@ Partial Public Class frmGraph
                     For I As Integer = 0 To GridSyousai.RowCount - 1
                         'Grid詳細の、結果量で色を再度変更
                         GridSyousai.Rows(I).Cells(10).Style.ForeColor = SystemColors.ControlText
+                        GridSyousai.Rows(I).Cells(10).Style.SelectionForeColor = SystemColors.ControlText
+                        GridSyousai.Rows(I).Cells(15).Style.ForeColor = SystemColors.ControlText
+                        GridSyousai.Rows(I).Cells(15).Style.SelectionForeColor = SystemColors.ControlText
                     Next
                     'メッセージの出力
                     MsgOut(lMsgLbl, "INFO", CType(clsLanguage.LanguageItemList.Item(534), String))
@@ -497,12 +500,11 @@ Partial Public Class frmGraph
 
             '用紙を横にする
             pd.DefaultPageSettings.Landscape = True
-            ' Landscape is kept only when the dialog's printer lists no A4 size. Finding A4
-            ' selects it and switches back to portrait.
+            ' A4 is selected when the dialog's printer lists it, and the page stays landscape.
             For Each ps In prt.PrinterSettings.PaperSizes
                 If ps.Kind = PaperKind.A4 Then
                     pd.DefaultPageSettings.PaperSize = ps
-                    pd.DefaultPageSettings.Landscape = False
+                    pd.DefaultPageSettings.Landscape = True
                     Exit For
                 End If
             Next
@@ -771,7 +773,9 @@ Partial Public Class frmGraph
             '   開始座標更新
             iYpos = iYpos + OneKouHigh
             iXpos = XMrg
-            gGraGrid.DrawString("【" + sDispTopStr + "】", New Font(sComFontType, iComFontSize), iComFontColor, iXpos, iYpos)
+            Using fnt As New Font(sComFontType, iComFontSize)
+                gGraGrid.DrawString("【" + sDispTopStr + "】", fnt, iComFontColor, iXpos, iYpos)
+            End Using
             '列見出し(セル単位)
             '   開始座標更新
             iYpos = iYpos + OneRowHigh
@@ -876,7 +880,10 @@ Partial Public Class frmGraph
             ' string font size is converted to Single, so "9" becomes 9.0.
             gGraCell.FillRectangle(bCellColor, iXpos, iYpos, iWidth, iHeight)
             '文字列表示
-            gGraCell.DrawString(sDispStr, New Font(sFontType, CType(sFontSize, Single)), bFontColor, iXpos, iYpos, sf)
+            Using fnt As New Font(sFontType, CType(sFontSize, Single))
+                gGraCell.DrawString(sDispStr, fnt, bFontColor, iXpos, iYpos, sf)
+            End Using
+            sf.Dispose()
             '枠線
             gGraCell.DrawRectangle(pCellLineColor, iXpos, iYpos, iWidth, iHeight)
             '原点を指定幅分移動

@@ -36,7 +36,10 @@ Partial Public Class frmGraph
 
             ' With centre alignment and a point given, the text is centred on x=800, not started
             ' there.
-            gGraGrh.DrawString(lblLegendTxt.Text, New Font(sComFontType, iComFontSize), iComFontColor, 800, 100, strFm)
+            Using fnt As New Font(sComFontType, iComFontSize)
+                gGraGrh.DrawString(lblLegendTxt.Text, fnt, iComFontColor, 800, 100, strFm)
+            End Using
+            strFm.Dispose()
 
         Catch ex As Exception
             Throw
@@ -210,6 +213,7 @@ Partial Public Class frmGraph
             legend.ForeColor = Color.Black
             legend.Name = "Legend_IVtok"
             legend.Enabled = False
+            chaStDetail.Legends.Add(legend)
 
 
             chaStDetail.ChartAreas(0).AxisX.MajorGrid.LineColor = Color.Gray

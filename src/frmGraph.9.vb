@@ -136,8 +136,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
     ''' <summary>
-    ''' Values are written unquoted. The reader splits lines on line breaks and fields on every
-    ''' comma, so a value holding either one shifts the fields after it.
+    ''' Values are written unquoted, one to a line, and read back as the whole line.
     ''' </summary>
     Private Sub SelSaveCsvCreateString(ByRef sCsvOut As String, ByVal sInput As String)
         Try
@@ -178,7 +177,7 @@ Partial Public Class frmGraph
             For iRowCnt1 = 0 To iRows1 - 1
 
                 ' The path is column 14, a backslash, then column 13.
-                sCsvOut = sCsvOut & String.Format("{0},{1}", (GridKihonData.Rows(iRowCnt1).Cells(14).Value + "\" + GridKihonData.Rows(iRowCnt1).Cells(13).Value), GridKihonData.Rows(iRowCnt1).Cells(19).Value)
+                sCsvOut = sCsvOut & String.Format("{0},{1}", SelSaveCsvField(GridKihonData.Rows(iRowCnt1).Cells(14).Value + "\" + GridKihonData.Rows(iRowCnt1).Cells(13).Value), GridKihonData.Rows(iRowCnt1).Cells(19).Value)
 
                 If iRowCnt1 < iRows1 - 1 Then
                     sCsvOut = sCsvOut & ","
@@ -190,6 +189,28 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
+    ''' <summary>
+    ''' A value holding a comma or a double quote is put in double quotes, with its own double
+    ''' quotes doubled, so SelSaveCsvSplit reads it back as one field.
+    ''' </summary>
+    Private Function SelSaveCsvField(ByVal oValue As Object) As String
+        Dim sValue As String = String.Format("{0}", oValue)
+        If sValue.Contains(",") Or sValue.Contains("""") Then
+            sValue = """" & sValue.Replace("""", """""") & """"
+        End If
+        Return sValue
+    End Function
+    ''' <summary>
+    ''' Splits one saved line at its commas; a field in double quotes keeps its own commas.
+    ''' </summary>
+    Private Function SelSaveCsvSplit(ByVal sLine As String) As String()
+        Using prs As New FileIO.TextFieldParser(New StringReader(sLine))
+            prs.SetDelimiters(",")
+            prs.HasFieldsEnclosedInQuotes = True
+            prs.TrimWhiteSpace = False
+            Return prs.ReadFields()
+        End Using
+    End Function
     Private Sub SelSaveCsvCreateSelStCnd(ByRef sCsvOut As String)
         Try
             Dim iRowCnt1 As Integer
@@ -229,8 +250,7 @@ Partial Public Class frmGraph
             iCols1 = GridKihonData.ColumnCount  '情報コントロールから列数取得
             For iRowCnt1 = 0 To iRows1 - 1
                 For iColCnt = 0 To iCols1 - 1
-                    sCsvOut = sCsvOut & String.Format("{0}", _
-                        GridKihonData.Rows(iRowCnt1).Cells(iColCnt).Value)
+                    sCsvOut = sCsvOut & SelSaveCsvField(GridKihonData.Rows(iRowCnt1).Cells(iColCnt).Value)
                     ' Checkbox fields read "value_color_readonly". For example, "True_1_0" is
                     ' checked, black and editable. The loader needs both suffixes and turns color
                     ' 1 into the Popup/Black look and anything else into Flat/DarkGray.
@@ -287,8 +307,7 @@ Partial Public Class frmGraph
             iCols1 = GridHikaku.ColumnCount     '情報コントロールから列数取得
             For iRowCnt1 = 0 To iRows1 - 1
                 For iColCnt = 0 To iCols1 - 1
-                    sCsvOut = sCsvOut & String.Format("{0}", _
-                        GridHikaku.Rows(iRowCnt1).Cells(iColCnt).Value)
+                    sCsvOut = sCsvOut & SelSaveCsvField(GridHikaku.Rows(iRowCnt1).Cells(iColCnt).Value)
                     If (iColCnt < (iCols1 - 1)) Then
                         sCsvOut = sCsvOut & ","
                     Else
@@ -474,10 +493,10 @@ Partial Public Class frmGraph
         Dim bChk As Boolean
         Try
             If sInputKihPath <> "" Then
-                sCbx = Split(sInputKihPath, ",")
+                sCbx = SelSaveCsvSplit(sInputKihPath)
 
                 ' Fields are taken as (path, flag) pairs, so only the odd-numbered ones are
-                ' tested. A comma inside a path shifts the pairing.
+                ' tested.
                 For i As Integer = 0 To (sCbx.Length / 2) - 1
                     If sCbx(i * 2 + 1) = "1" Then
                         bChk = True
@@ -540,7 +559,7 @@ Partial Public Class frmGraph
             For iRowCnt1 = 0 To iRows1 - 1
                 ' Rows(iRowCnt1) is the row just added only when the grid started empty.
                 GridHikaku.Rows.Add()
-                sRowData = Split(sCsvRead(iIndex + iRowCnt1), ",")
+                sRowData = SelSaveCsvSplit(sCsvRead(iIndex + iRowCnt1))
                 iCols1 = sRowData.Length
                 For iColCnt = 0 To iCols1 - 1
                     GridHikaku.Rows(iRowCnt1).Cells(iColCnt).Value = _
@@ -625,7 +644,7 @@ Partial Public Class frmGraph
             bEventMsk = False
             For iRowCnt1 = 0 To iRows1 - 1
                 GridKihonData.Rows.Add()
-                sRowData = Split(sCsvRead(iIndex + iRowCnt1), ",")
+                sRowData = SelSaveCsvSplit(sCsvRead(iIndex + iRowCnt1))
                 iCols1 = sRowData.Length
                 For iColCnt = 0 To iCols1 - 1
                     ' "True" checks the box. "False", empty text or anything else leaves it

@@ -15,6 +15,8 @@ Public Class frmMaintenance
     ''' positions back from it, so it must be reloaded whenever a maker combo changes.
     ''' </summary>
     Private sArrPanel As New ArrayList
+    ' The customer tab's models, kept apart from the panel tab's list in sArrPanel.
+    Private sArrPanelKok As New ArrayList
     ''' <summary>
     ''' This one list backs every maker combo and the maker list box. Each fill replaces its
     ''' contents, and every position read from those controls is used as an index into it, so a
@@ -327,12 +329,12 @@ Public Class frmMaintenance
             '2014.10.18 メーカー無しパネル型式を追加のため↑にした
             If cmbMaker.SelectedIndex >= 0 Then
                 WkMakerCode = sArrMakerName.Item(cmbMaker.SelectedIndex).PanelMakerCD
-                sArrPanel.Clear()
-                If WkDBAccess.GetPanelInfo(WkMakerCode, sArrPanel, frmMain.sArrPanel) = True Then
+                sArrPanelKok.Clear()
+                If WkDBAccess.GetPanelInfo(WkMakerCode, sArrPanelKok, frmMain.sArrPanel) = True Then
                     Dim i As Integer
                     Dim tblPan As clsDefine.PANEL
-                    For i = 0 To sArrPanel.Count - 1
-                        tblPan = CType(sArrPanel.Item(i), clsDefine.PANEL)
+                    For i = 0 To sArrPanelKok.Count - 1
+                        tblPan = CType(sArrPanelKok.Item(i), clsDefine.PANEL)
                         'パネル型式を全てセット
                         cmbKatasiki.Items.Add(tblPan.sPanelKata)
                     Next i
@@ -352,8 +354,8 @@ Public Class frmMaintenance
         Dim tblPan As clsDefine.PANEL
         ' 選択しているパネル型式の情報をセット
         ArrPos = Me.cmbKatasiki.SelectedIndex
-        If ArrPos <= sArrPanel.Count Then
-            tblPan = CType(sArrPanel.Item(ArrPos), clsDefine.PANEL)
+        If ArrPos <= sArrPanelKok.Count - 1 Then
+            tblPan = CType(sArrPanelKok.Item(ArrPos), clsDefine.PANEL)
             '短絡電流温度係数
             If tblPan.fTanraku >= 0 Then
                 txtTanrakuKok.Text = CStr(tblPan.fTanraku)
@@ -425,6 +427,7 @@ Public Class frmMaintenance
                         ' After a successful save the form is emptied, not reloaded.
                         Call SetTableToGamen(tblKokyaku)
                     Else
+                        MsgOut(lblMsgKok, "ERR", WkErrMsg)
                         Exit Sub
                     End If
                 Else
@@ -709,6 +712,8 @@ Public Class frmMaintenance
 
                 'パネル型式情報　登録
                 If dbaccess.UpdatePanel(tblPanel, frmMain.sArrPanel, WkErrMsg) = False Then
+                    MsgOut(lblMsgPnl, "ERR", WkErrMsg)
+                    Exit Sub
                 End If
 
             ' Moving a model needs the model text, a source maker and a different target maker,
@@ -913,7 +918,7 @@ Public Class frmMaintenance
         ' パネル型式
         cmbKatasiki.Text = tblKokyaku.sPanelKata
         ' パネル型式(廃止した型式コードが設定されていた場合に型式コードの表示に空白を表示しない為)　2011.04.26
-        If cmbKatasiki.Text.Trim <> "" And cmbKatasiki.Text.Trim = "" Then
+        If tblKokyaku.sPanelKata.Trim <> "" And cmbKatasiki.Text.Trim = "" Then
             '廃止された型式コード：
             MsgOut(lblMsgKok, "ERR", LanguageItemList(227) & tblKokyaku.sPanelKata & LanguageItemList(228))
         End If

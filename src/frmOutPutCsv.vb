@@ -172,6 +172,8 @@ Public Class frmOutPutCsv
             End If
         End If
 
+        dlgK.Dispose()
+        dlgKEN.Dispose()
         dlgK = Nothing      'つど解放
         dlgKEN = Nothing
 
@@ -236,7 +238,7 @@ Public Class frmOutPutCsv
             Else
                 '検索エラー
                 MsgOut(Me.lblMsg, "ERR", CType(clsLanguage.LanguageItemList(62) & sKanriNo, String))   '測定データの検索に失敗しました。
-                Exit Sub
+                GoTo LPEND
             End If
             'データがある場合の処理
             Dim grlp As Integer = 0 'DataGrid行数

@@ -685,15 +685,17 @@ proc_end:
         Dim sDPathU As String
         Dim sFPathC, sFPathU As String
         Dim files(-1) As String
+        Dim bDeleted As Boolean = False
 
         bolRtn = False
 
         ' The management record is deleted before the file is looked at, so when the file is
-        ' missing or the copy fails the record is already gone.
+        ' missing or the copy fails the record is made again at the end.
         If objDA.DeleteKeisokuKanri(txtKNo.Text, sDate, sFileName, frmMain.sArrSokutei) = False Then
             sErrMsg = LanguageItemList(118) & txtKNo.Text & "," & sDate & "," & sFileName  '"測定管理情報の削除に失敗しました。"
             GoTo proc_end
         End If
+        bDeleted = True
 
         sFPathC = sCsvPath & sDate & "\" & sFileName
         sFPathU = sUnkouwPath & "\" & sDate & "\" & sFileName
@@ -727,6 +729,7 @@ proc_end:
         End If
 
 proc_end:
+        If bDeleted And Not bolRtn Then objDA.MakeKeisokuKanriData(txtKNo.Text, sDate, sFileName, frmMain.sArrSokutei)
         objDA = Nothing
 
         Return bolRtn

@@ -11,6 +11,10 @@ Namespace System.Management
 
     Public Class ManagementObjectCollection
         Inherits Collections.ObjectModel.Collection(Of ManagementObject)
+        Implements IDisposable
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class ManagementClass

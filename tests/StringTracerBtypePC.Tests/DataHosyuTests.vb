@@ -47,6 +47,17 @@ Public Class DataHosyuTests
         DeleteTicked(h, 0)
         Assert.Equal({DataRow("0001", "20261212", "0900M200.CSV")}, ReadLines(P("DATA", "DATA.CSV")))
         Assert.Single(Main.sArrSokutei)
+
+        ' A record that cannot be taken out of the list file is reported.
+        PickDate(h.btnSokuteiShow, "20261212")
+        h.btnDisp.PerformClick()
+        File.Delete(P("DATA", "DATA.CSV"))
+        Directory.CreateDirectory(P("DATA", "DATA.CSV"))
+        h.GridIchiran(1, 0).Value = True
+        Using New ModalAnswer(Sub(d) d.DialogResult = DialogResult.Yes)
+            h.btnDelete.PerformClick()
+        End Using
+        Assert.StartsWith(clsLanguage.LanguageItemList(407), h.lblMsg.Text)
         h.Dispose()
     End Sub
 

@@ -55,6 +55,19 @@ Public Class GraphTests
         End Using
         Assert.Equal(1, f.TabControl1.SelectedIndex)
         Assert.Equal(8, f.chaStDetail.Series.Where(Function(s) s.Points.Count > 0).Count())   ' I-V and STC
+        Assert.Contains(f.chaStDetail.Legends, Function(l) l.Name = f.chaStDetail.Series(0).Legend)
+
+        ' Smoothing puts a point between each two measured points, along the whole curve.
+        f.chkHokan.Checked = True
+        Using m As New ModalAnswer()
+            f.btnGraphDraw.PerformClick()
+            Assert.Empty(m.Messages)
+        End Using
+        Dim pts = f.chaStDetail.Series(0).Points
+        Assert.Equal(19, pts.Count)
+        Assert.Equal((pts(16).XValue + pts(18).XValue) / 2, pts(17).XValue, 3)
+        Assert.Equal((pts(16).YValue + pts(18).YValue) / 2, pts(17).YValue, 3)
+        f.chkHokan.Checked = False
 
         f.chkKihonDataSetei.Checked = False                              ' the list shows the STC values
         Assert.Equal("9.91", f.GridSyousai.Rows(0).Cells(4).Value)       ' 8 + 8*(1000/800-1) + 0.005*(25-45) at 1.9 V, carried to V = 0
@@ -117,13 +130,47 @@ Public Class GraphTests
     End Sub
 
     <Fact>
+    Public Sub AddingSeveralRows_LeavesOutAFileThatCannotBeRead()
+        Customer()
+        Dim f = OpenWithCustomer()
+        File.Delete(P("CSV", "20261201", "1000S100.CSV"))
+        Dim r = f.GridKihon.GetCellDisplayRectangle(1, 0, False)
+        Raise(f.GridKihon, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + 5, 0))
+        f.GridKihon.Rows(1).Selected = True
+        Using New ModalAnswer()
+            f.btnKihonAdd.PerformClick()
+        End Using
+        Assert.Equal(1, f.GridKihonData.RowCount)
+        Assert.Equal("1100S200.CSV", f.GridKihonData.Rows(0).Cells(13).Value)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub StcCurveAlone_WithEveryStringMarked_KeepsItsAxesInOrder()
+        Customer(irradiance2:="x")
+        WriteMeasurement(P("CSV", "20261201", "1000S100.CSV"), irradiance:="x")
+        Dim f = Both()
+        f.chkKisoTokuseiSetei.Checked = True
+        f.chkKihonDataSetei.Checked = False
+        Using New ModalAnswer()
+            f.btnGraphDisp.PerformClick()
+        End Using
+        Dim area = f.chaStDetail.ChartAreas(0)
+        Assert.True(area.AxisX.Minimum < area.AxisX.Maximum)
+        Assert.True(area.AxisY.Minimum < area.AxisY.Maximum)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ByDate_Compare_Delete_Move()
         Customer()
-        File.AppendAllText(P("DATA", "DATA.CSV"), DataRow("0001", "20261203", "1300S200.CSV") & vbCrLf)
+        File.AppendAllText(P("DATA", "DATA.CSV"), DataRow("0009", "20261203", "1300S200.CSV") & vbCrLf)   ' its customer is gone
         WriteMeasurement(P("CSV", "20261203", "1300S200.CSV"))
         Reload()
         Dim f As New frmGraph
         f.Show()
+        PickDate(f.btnKeisokuShow, "20261203")
+        Assert.Equal("", CStr(f.GridKihon.Rows(0).Cells(1).Value))       ' no customer name
         PickDate(f.btnKeisokuShow, "20261202")
         Assert.Equal(1, f.GridKihon.RowCount)                            ' the measurements of that day
         Assert.Equal("1100S200.CSV", f.GridKihon.Rows(0).Cells(6).Value)
@@ -132,6 +179,7 @@ Public Class GraphTests
         f.chkHikaku.Checked = True
         AddRow(f.GridKihon, f.btnKihonAdd, 0)
         Assert.Equal(1, f.GridHikaku.RowCount)                           ' the other S2 measurement
+        Assert.Equal("", CStr(f.GridHikaku.Rows(0).Cells(1).Value))
         AddRow(f.GridHikaku, f.btnHikakuAdd, 0)
         Assert.Equal(2, f.GridKihonData.RowCount)
         Assert.Equal("1100S200.CSV", f.GridKihonData.Rows(0).Cells(13).Value)
@@ -156,6 +204,8 @@ Public Class GraphTests
     <Fact>
     Public Sub SelectionIsSavedToAFile_AndLoadedBack()
         Customer()
+        WriteUtf8(P("DATA", "USER.CSV"), UserRow("0001", "Yamada, Taro", "ﾔﾏﾀﾞ", "0001", "P-250"))
+        Reload()
         Dim f = Both()
         f.chkKisoTokuseiSetei.Checked = True
         Dim path = P("selection.csv")
@@ -174,6 +224,7 @@ Public Class GraphTests
         End Using
         Assert.Equal("Yamada", g.txtKokyakuName.Text)
         Assert.Equal(2, g.GridKihonData.RowCount)
+        Assert.Equal("Yamada, Taro", g.GridKihonData.Rows(0).Cells(15).Value)
         Assert.True(g.chkKisoTokuseiSetei.Checked)
         Assert.Equal(4, g.GridSyousai.RowCount)
         g.Dispose()

@@ -32,16 +32,19 @@ Public Class MaintenanceTests
         Assert.Contains(ReadLines(P("DATA", "USER.CSV")), Function(l) l.StartsWith("""0003"",""Suzuki"",""ｽｽﾞｷ"""))
 
         PickCustomer(f.btnKokyaku, "0003", "Suzuki")
-        f.txtKokyakuName.Text = "Suzuki Ichiro"
+        f.txtKokyakuName.Text = "Suzuki ""Ichiro"""
         f.btnSave.PerformClick()
         Assert.Equal(3, ReadLines(P("DATA", "USER.CSV")).Length)
-        Assert.Contains(ReadLines(P("DATA", "USER.CSV")), Function(l) l.StartsWith("""0003"",""Suzuki Ichiro"""))
+        Using New ModalAnswer()
+            Reload()                                                    ' read back from the file
+        End Using
+        Assert.Equal("Suzuki ""Ichiro""", Main.sArrKokyaku.Cast(Of clsDefine.KOKYAKU).Single(Function(k) k.sKokyakuNo = "0003").sKokyakuName)
 
         PickCustomer(f.btnKokyaku, "0001", "Yamada")
         f.btnDelete.PerformClick()
         f.btnSave.PerformClick()
         Assert.Equal(clsLanguage.LanguageItemList(181), f.lblMsgKok.Text)   ' has measurements
-        PickCustomer(f.btnKokyaku, "0003", "Suzuki Ichiro")
+        PickCustomer(f.btnKokyaku, "0003", "Suzuki ""Ichiro""")
         f.btnDelete.PerformClick()
         Using m As New ModalAnswer(Sub(d) d.DialogResult = DialogResult.Yes)
             f.btnSave.PerformClick()
@@ -70,6 +73,21 @@ Public Class MaintenanceTests
         f.btnSave.PerformClick()
         Assert.Equal(clsLanguage.LanguageItemList(item) & bad, f.lblMsgKok.Text)
         Assert.Equal(2, ReadLines(P("DATA", "USER.CSV")).Length)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Customer_ModelCoefficients_ComeFromTheCustomersMaker_WhateverThePanelTabShows()
+        Dim f = Open()
+        File.AppendAllText(P("DATA", "PANEL.CSV"), """P-260"",""0001"",""0.007"",""-0.1"",""0.4"",""0.0012""," & vbCrLf &
+                           """P-400"",""0002"",""0.009"",""-0.1"",""0.4"",""0.0012""," & vbCrLf)
+        Reload()
+        PickCustomer(f.btnKokyaku, "0001", "Yamada")                    ' Maker A: P-250, P-260
+        f.TabMaintenance.SelectedIndex = 1
+        f.cmbPanelMakerName.SelectedIndex = 1                           ' the panel tab lists Maker B's one model
+        f.TabMaintenance.SelectedIndex = 0
+        f.cmbKatasiki.SelectedItem = "P-260"
+        Assert.Equal("0.007", f.txtTanrakuKok.Text)
         f.Dispose()
     End Sub
 
@@ -166,6 +184,18 @@ Public Class MaintenanceTests
             f.btnSaveKatasiki.PerformClick()
         End Using
         Assert.DoesNotContain(ReadLines(P("DATA", "PANEL.CSV")), Function(l) l.Contains("P-300"))
+
+        ' A save that cannot be written is not reported as done, and the inputs stay.
+        f.btnSinkiKatasiki.PerformClick()
+        f.txtPanelKatasikiCode.Text = "P-310"
+        File.Delete(P("DATA", "PANEL.CSV"))
+        Directory.CreateDirectory(P("DATA", "PANEL.CSV"))
+        Using m As New ModalAnswer()
+            f.btnSaveKatasiki.PerformClick()
+            Assert.Single(m.Messages)
+        End Using
+        Assert.NotEqual(clsLanguage.LanguageItemList(226), f.lblMsgPnl.Text)
+        Assert.Equal("P-310", f.txtPanelKatasikiCode.Text)
         f.Dispose()
     End Sub
 
@@ -174,8 +204,7 @@ Public Class MaintenanceTests
         Open().Dispose()
         Dim j As New dlgKokyaku
         Using New ModalAnswer(Sub(d)
-                                  j.TabList.SelectedIndex = 7                              ' ヤ
-                                  Raise(j.TabList, "OnClick", EventArgs.Empty)
+                                  j.TabList.SelectedIndex = 7                              ' ヤ, as the arrow keys change it
                                   j.lstKanaYA.SelectedIndex = 0
                                   j.OK_Button.PerformClick()
                               End Sub)
@@ -186,7 +215,6 @@ Public Class MaintenanceTests
         Dim e As New dlgKokyakuEN
         Using New ModalAnswer(Sub(d)
                                   e.TabList.SelectedIndex = 18                             ' S
-                                  Raise(e.TabList, "OnClick", EventArgs.Empty)
                                   e.lstAlphabetS.SelectedIndex = 0
                                   e.OK_Button.PerformClick()
                               End Sub)

@@ -43,6 +43,15 @@ Public Class WariateTests
         Assert.Equal(1, f.GridIchiran.RowCount)
         Assert.Single(ReadLines(P("DATA", "DATA.CSV")))
         Assert.Single(Directory.GetFiles(P("UNKNOWN"), "*.CSV", SearchOption.AllDirectories))   ' back among the unassigned
+
+        Dim left = DataRow("0001", CStr(f.GridIchiran(2, 0).Value), CStr(f.GridIchiran(3, 0).Value))
+        File.Delete(P("CSV", CStr(f.GridIchiran(2, 0).Value), CStr(f.GridIchiran(3, 0).Value)))   ' gone from the customer's folder
+        f.GridIchiran(1, 0).Value = True
+        Using New ModalAnswer(Sub(d) d.DialogResult = DialogResult.Yes)
+            f.btnAction.PerformClick()
+        End Using
+        Assert.Equal(Color.Red, f.lblMsg.ForeColor)
+        Assert.Equal({left}, ReadLines(P("DATA", "DATA.CSV")))          ' the record stays
         f.Dispose()
     End Sub
 
