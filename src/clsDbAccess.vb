@@ -115,11 +115,7 @@ Public Class clsDbAccess
             poOleTrn.Commit()
             poOLeCon.Close()
         Catch ex As Exception
-            ' A broken connection has already ended the transaction, and its Rollback throws.
-            Try
-                If poOleTrn IsNot Nothing Then poOleTrn.Rollback()
-            Catch
-            End Try
+            RollbackTrn(poOleTrn)
             poOLeCon.Close()
             LastErrInf = ex.ToString
             ' lCount is 0 if Open fails and Count + 1 after the loop ends. With 3 queued
@@ -175,11 +171,7 @@ Public Class clsDbAccess
             poSCCon.Close()
 
         Catch ex As Exception
-            ' A broken connection has already ended the transaction, and its Rollback throws.
-            Try
-                If poSCTrn IsNot Nothing Then poSCTrn.Rollback()
-            Catch
-            End Try
+            RollbackTrn(poSCTrn)
             poSCCon.Close()
             LastErrInf = ex.ToString
             If i >= 1 AndAlso i <= poSQLCol.Count Then
@@ -225,11 +217,7 @@ Public Class clsDbAccess
             poSCCon.Close()
 
         Catch ex As Exception
-            ' A broken connection has already ended the transaction, and its Rollback throws.
-            Try
-                If poSCTrn IsNot Nothing Then poSCTrn.Rollback()
-            Catch
-            End Try
+            RollbackTrn(poSCTrn)
             poSCCon.Close()
             LastErrInf = ex.ToString
             ErrMsg = "ＤＢ更新エラー : " & sSql & " : " & ex.ToString
@@ -237,6 +225,17 @@ Public Class clsDbAccess
         End Try
 
     End Function
+    ''' <summary>
+    ''' Rolls back a transaction begun in this call, if any. A broken connection has already ended
+    ''' the transaction, and its Rollback throws; that is passed over, so the caller still closes
+    ''' the connection and keeps the first error.
+    ''' </summary>
+    Private Sub RollbackTrn(ByVal trn As IDbTransaction)
+        Try
+            If trn IsNot Nothing Then trn.Rollback()
+        Catch
+        End Try
+    End Sub
     '############################################################################ 
     ' Function : ClearPoolSC                                    
     ' 機能     : 全てのSQLServerプール接続をクリアする
