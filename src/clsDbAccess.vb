@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class clsDbAccess
 
-    Public DBMSTyep As String
+    Public DBMSType As String
     Public DbConnectionStr As String
     Public LastErrInf As String
     Public ErrMsg As String = ""
@@ -33,13 +33,11 @@ Public Class clsDbAccess
                                Optional asDataSetName As String = "DataSetTable") As Boolean
 
         GetDataSet = False
-        Dim indexOleDb As Integer = 0
-        Dim indexSQLClient As Integer = 1
         Try
-            ' DBMSTyep must read 0 (OLE DB) or 1 (SqlClient). Any other number matches neither
+            ' DBMSType must read 0 (OLE DB) or 1 (SqlClient). Any other number matches neither
             ' case, yet the call still returns True and leaves aoDataSet as passed.
-            Select Case DBMSTyep
-                Case indexOleDb
+            Select Case DBMSType
+                Case clsDefine.P_DBMS_TYPE_ACCESS
                     ' OleDbのアダプタは一度使用したら再使用できない？(ExecuteNonQueryの機能は別のコネクション)
                     poOleDa = Nothing
                     ' Fill opens and closes the adapter's own connection from DbConnectionStr, so
@@ -47,7 +45,7 @@ Public Class clsDbAccess
                     poOleDa = New OleDbDataAdapter(asSQL, DbConnectionStr)
                     aoDataSet = New DataSet
                     poOleDa.Fill(aoDataSet)
-                Case indexSQLClient
+                Case clsDefine.P_DBMS_TYPE_MSSQL
                     poSCCon = Nothing
                     poSCDa = New SqlDataAdapter(asSQL, DbConnectionStr)
                     aoDataSet = New DataSet()
@@ -85,7 +83,7 @@ Public Class clsDbAccess
     '############################################################################ 
     Public Function ExecuteNonQuery() As Boolean
 
-        ' Always uses OLE DB, whatever DBMSTyep holds. All queued statements commit together, or
+        ' Always uses OLE DB, whatever DBMSType holds. All queued statements commit together, or
         ' all roll back.
         ExecuteNonQuery = True
 
@@ -262,9 +260,9 @@ Public Class clsDbAccess
     ' 制限事項 : なし                                           
     '############################################################################ 
     Public Function ErrLog(ByVal sConStr As String, ByVal sID As String, ByVal sErr As String)
-        ' This overwrites DBMSTyep and DbConnectionStr on the instance, so later calls here use
+        ' This overwrites DBMSType and DbConnectionStr on the instance, so later calls here use
         ' sConStr over SqlClient.
-        DBMSTyep = 1   ' 0 : OleDbsql / 1 : SqlClient
+        DBMSType = clsDefine.P_DBMS_TYPE_MSSQL
         DbConnectionStr = sConStr
         Dim sSql As String = "INSERT INTO ErrLog VALUES( "
         ' Doubling single quotes keeps the values inside T-SQL literals: it's becomes 'it''s'.

@@ -17,9 +17,9 @@ Public Class clsSqlmdl
         ' Attaches the .mdf at this fixed path to the local SQLEXPRESS instance using Windows
         ' authentication.
         clsDBO = New clsDbAccess
-        clsDBO.DbConnectionStr = "Data Source=.\SQLEXPRESS;AttachDbFilename=C:\TRACE_PC\MSSQL\TRACE_PC.mdf;Initial Catalog=TRACE_PC;Integrated Security=True"
+        clsDBO.DbConnectionStr = clsDefine.P_DBMS_CONNECTION_STRING
         '新しいデータベース
-        clsDBO.DBMSTyep = 1
+        clsDBO.DBMSType = clsDefine.P_DBMS_TYPE_MSSQL
     End Sub
 
     ''' <summary>
@@ -39,7 +39,6 @@ Public Class clsSqlmdl
     ''' </summary>
     Public Function GetKokyakuMaxCode(ByRef sCode As String) As Boolean
         Dim ds As New DataSet
-        Dim i As Integer
         Dim sSQL As String
 
         GetKokyakuMaxCode = False
@@ -110,7 +109,6 @@ Public Class clsSqlmdl
     Public Function GetKokyakuInf(ByRef tKokyaku As clsDefine.KOKYAKU) As Boolean
         Dim clsDefine As New clsDefine
         Dim ds As New DataSet
-        Dim i As Integer
         Dim sSQL As String
 
         GetKokyakuInf = False
@@ -159,7 +157,6 @@ Public Class clsSqlmdl
         Dim ds As New DataSet
         Dim sSQL As String
         Dim iP As Integer
-        Dim sKana As String
         Dim sComd As String = ""
 
         UpdateKokyaku = False
@@ -344,7 +341,6 @@ Public Class clsSqlmdl
         Dim ds As New DataSet
         Dim sSQL As String
         Dim iP As Integer
-        Dim sKana As String
         Dim sComd As String = ""
 
         UpdatePanelMaker = False
@@ -433,7 +429,6 @@ Public Class clsSqlmdl
         Dim ds As New DataSet
         Dim sSQL As String
         Dim iP As Integer
-        Dim sKana As String
         Dim sComd As String = ""
 
         UpdatePanelKatasiki = False
@@ -596,7 +591,6 @@ Public Class clsSqlmdl
     Public Function GetPanelInfKatasiki(sPanelCode As String, ByRef tPanelInf As clsDefine.PANEL) As Boolean
         Dim ds As New DataSet
         Dim sSQL As String
-        Dim i As Integer
 
         GetPanelInfKatasiki = False
 
@@ -775,7 +769,6 @@ Public Class clsSqlmdl
         Dim ds As New DataSet
         Dim sSQL As String
         Dim iP As Integer
-        Dim sKana As String
 
         chkTourokuSumi = False
 
@@ -920,7 +913,6 @@ Public Class clsSqlmdl
     Public Function CheckKeisokuKanri(sKanriNo As String) As Boolean
         Dim ds As New DataSet
         Dim sSQL As String
-        Dim i As Integer
 
         CheckKeisokuKanri = False
 
