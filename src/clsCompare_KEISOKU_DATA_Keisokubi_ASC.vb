@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
 
 Public Class clsCompare_KEISOKU_DATA_Keisokubi_ASC
 	Implements IComparer
@@ -10,18 +9,18 @@ Public Class clsCompare_KEISOKU_DATA_Keisokubi_ASC
 	
 	Function Compare(ByVal right As Object, ByVal left As Object) As Integer Implements IComparer.Compare
 		
-		Dim w_der As Double '計測ファイルの日付
-		Dim w_del As Double  '計測ファイルの日付
+		Dim dRight As Double '計測ファイルの日付
+		Dim dLeft As Double  '計測ファイルの日付
 		
 		
 		' sKeisokubi must parse as a number.
-		w_der = CDbl(DirectCast(right, clsDefine.KEISOKU_DATA).sKeisokubi)
-		w_del = CDbl(DirectCast(left, clsDefine.KEISOKU_DATA).sKeisokubi)
+		dRight = CDbl(DirectCast(right, clsDefine.KEISOKU_DATA).sKeisokubi)
+		dLeft = CDbl(DirectCast(left, clsDefine.KEISOKU_DATA).sKeisokubi)
 		
 		
-		If w_der - w_del > 0 Then
+		If dRight - dLeft > 0 Then
 			Compare = 1
-		ElseIf w_der - w_del < 0 Then 
+		ElseIf dRight - dLeft < 0 Then 
 			Compare = - 1
 		Else
 			

@@ -1,4 +1,3 @@
-Imports VB = Microsoft.VisualBasic
 Imports System.IO
 Imports System.Text
 Imports Microsoft.VisualBasic.FileIO
@@ -20,7 +19,7 @@ Public Class clsFileIO
     ''' <param name="sToDir">移動先ディレクトリ</param>
     ''' <returns>結果</returns>
     ''' <remarks></remarks>
-    Public Function fpMoveDir(ByVal sFromDir As String, ByVal sToDir As String) As Boolean
+    Public Function pfMoveDir(ByVal sFromDir As String, ByVal sToDir As String) As Boolean
 
         Dim bRet As Boolean = False
 
@@ -332,8 +331,6 @@ Public Class clsFileIO
                               ByRef csvData As clsDefine.CsvData) As Boolean
         Dim fi As Integer
 
-        Dim ArrData As New ArrayList
-
         Dim iLine As Integer
         Dim bRet As Boolean
         Dim strTimeData As String = ""
@@ -360,8 +357,6 @@ Public Class clsFileIO
             While Not sr.EndOfData  '読み出し
 
                 Dim strings() As String = sr.ReadFields()
-
-                ArrData.Add(strings) '読んだデータを追加
 
                 Select Case iLine
                     Case 0
@@ -630,7 +625,6 @@ ExitWhile:
     Public Function pfWriteCsvData(ByVal sType As String, ByVal csvFileName As String, _
                               ByRef csvData As ArrayList, ByRef nDataCount As Integer, _
                               ByRef nDataColum As Integer) As Boolean
-        Dim ArrData As New ArrayList
         Dim bRet As Boolean = False
         Dim nLine As Integer
         Dim sTextLine As String
@@ -647,10 +641,8 @@ ExitWhile:
                 IO.Directory.CreateDirectory(DirName)
             End If
 
-            objEnc = Encoding.GetEncoding("UTF-8") 'ぜったいUTF-8 SJISだと日本語の行頭に～が入る
-
-            ' The file is written as UTF-8 without a byte order mark, and this replaces the
-            ' encoding set on the line above.
+            'ぜったいUTF-8 SJISだと日本語の行頭に～が入る
+            ' The file is written as UTF-8 without a byte order mark.
             objEnc = New Text.UTF8Encoding(False)
 
             ' Opening the writer with append False empties an existing file at once. A failure

@@ -32,37 +32,37 @@ Public Class clsSTCData
         mHeiretuNum = 1
     End Sub
 
-    Public Sub New(ByVal fields() As String, Optional ByVal stIdex As Integer = 0)
+    Public Sub New(ByVal fields() As String, Optional ByVal stIndex As Integer = 0)
         ' Stays False unless all numeric fields parse; a rejected row keeps zero values, not the
         ' defaults set by New().
         mState = False
         If fields IsNot Nothing Then
-            ' Needs at least 12 fields from stIdex on; fewer rejects the row.
-            If fields.Length - stIdex >= STC_FIELDS_CNT Then
+            ' Needs at least 12 fields from stIndex on; fewer rejects the row.
+            If fields.Length - stIndex >= STC_FIELDS_CNT Then
                 Dim intVal As Integer, doubleVal As Double
                 ' Index 9 is the module name and goes unchecked; fields past index 11 are ignored.
-                For i As Integer = 0 To fields.Length - stIdex - 1
+                For i As Integer = 0 To fields.Length - stIndex - 1
                     Select Case i
                         Case 0, 5, 6
-                            If Not Integer.TryParse(fields(i + stIdex), intVal) Then Return
+                            If Not Integer.TryParse(fields(i + stIndex), intVal) Then Return
                         Case 1, 2, 3, 4, 7, 8, 10, 11
-                            If Not Double.TryParse(fields(i + stIdex), doubleVal) Then Return
+                            If Not Double.TryParse(fields(i + stIndex), doubleVal) Then Return
                     End Select
                 Next
                 ' Every field passed TryParse above, so these Parse calls do not throw and no row
                 ' is half-assigned.
-                mNo = Integer.Parse(fields(0 + stIdex))
-                mAlpha = Double.Parse(fields(1 + stIdex))
-                mBeta = Double.Parse(fields(2 + stIdex))
-                mTyokuretu = Double.Parse(fields(3 + stIdex))
-                mKyokusen = Double.Parse(fields(4 + stIdex))
-                mTyokuretuNum = Integer.Parse(fields(5 + stIdex))
-                mHeiretuNum = Integer.Parse(fields(6 + stIdex))
-                mIsc = Double.Parse(fields(7 + stIdex))
-                mVoc = Double.Parse(fields(8 + stIdex))
-                mModule = fields(9 + stIdex)
-                mIpm = Double.Parse(fields(10 + stIdex))
-                mVpm = Double.Parse(fields(11 + stIdex))
+                mNo = Integer.Parse(fields(0 + stIndex))
+                mAlpha = Double.Parse(fields(1 + stIndex))
+                mBeta = Double.Parse(fields(2 + stIndex))
+                mTyokuretu = Double.Parse(fields(3 + stIndex))
+                mKyokusen = Double.Parse(fields(4 + stIndex))
+                mTyokuretuNum = Integer.Parse(fields(5 + stIndex))
+                mHeiretuNum = Integer.Parse(fields(6 + stIndex))
+                mIsc = Double.Parse(fields(7 + stIndex))
+                mVoc = Double.Parse(fields(8 + stIndex))
+                mModule = fields(9 + stIndex)
+                mIpm = Double.Parse(fields(10 + stIndex))
+                mVpm = Double.Parse(fields(11 + stIndex))
 
                 mState = True
             End If

@@ -1158,7 +1158,7 @@ LabelClose:
 
 
                 'CSVバックアップ
-                If objFileIO.fpMoveDir(strFullPath & "CSV\", strFullPath & "BACKUP\" & BackupDefault & "_CSV\") = False Then
+                If objFileIO.pfMoveDir(strFullPath & "CSV\", strFullPath & "BACKUP\" & BackupDefault & "_CSV\") = False Then
                     Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(437)))    'CSVフォルダのバックアップに失敗しました
                     ' Only a failed move goes to LabelRecovery. Failures after a move that go to
                     ' LabelClose leave the moved folders under BACKUP.
@@ -1175,7 +1175,7 @@ LabelClose:
                 End If
 
                 'UNKNOWNバックアップ
-                If objFileIO.fpMoveDir(strFullPath & "UNKNOWN", strFullPath & "BACKUP\" & BackupDefault & "_UNKNOWN") = False Then
+                If objFileIO.pfMoveDir(strFullPath & "UNKNOWN", strFullPath & "BACKUP\" & BackupDefault & "_UNKNOWN") = False Then
                     Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(439)))    'UNKNOWNフォルダのバックアップに失敗しました
                     GoTo LabelRecovery
                 End If
@@ -1190,7 +1190,7 @@ LabelClose:
                 End If
 
                 'DATAバックアップ
-                If objFileIO.fpMoveDir(strFullPath & "DATA\", strFullPath & "BACKUP\" & BackupDefault & "_DATA\") = False Then
+                If objFileIO.pfMoveDir(strFullPath & "DATA\", strFullPath & "BACKUP\" & BackupDefault & "_DATA\") = False Then
                     Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(441)))    'DATAフォルダのバックアップに失敗しました
                     GoTo LabelRecovery
                 End If
@@ -1289,17 +1289,17 @@ LabelClose:
 ' message, so the last one is what stays on screen.
 LabelRecovery:      'リカバリ処理
         'CSVフォルダ
-        If objFileIO.fpMoveDir(strFullPath & "BACKUP\" & BackupDefault & "_CSV\", strFullPath & "CSV\") = False Then
+        If objFileIO.pfMoveDir(strFullPath & "BACKUP\" & BackupDefault & "_CSV\", strFullPath & "CSV\") = False Then
             Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(437)))    'CSVフォルダのバックアップに失敗しました
         End If
 
         'UNKNOWNフォルダ
-        If objFileIO.fpMoveDir(strFullPath & "BACKUP\" & BackupDefault & "_UNKNOWN", strFullPath & "UNKNOWN") = False Then
+        If objFileIO.pfMoveDir(strFullPath & "BACKUP\" & BackupDefault & "_UNKNOWN", strFullPath & "UNKNOWN") = False Then
             Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(439)))    'UNKNOWNフォルダのバックアップに失敗しました
         End If
 
         'DATAフォルダ
-        If objFileIO.fpMoveDir(strFullPath & "BACKUP\" & BackupDefault & "_DATA\", strFullPath & "DATA\") = False Then
+        If objFileIO.pfMoveDir(strFullPath & "BACKUP\" & BackupDefault & "_DATA\", strFullPath & "DATA\") = False Then
             Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(441)))    'DATAフォルダのバックアップに失敗しました
         End If
 
