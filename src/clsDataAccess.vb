@@ -331,7 +331,7 @@ Public Class clsDataAccess
         Dim bRet As Boolean = False
         Dim iRow As Integer = 0
         Dim tData As KEISOKU_DATA
-        Dim tKokyaktuInf As KOKYAKU
+        Dim tKokyakuInf As KOKYAKU
         Dim bCondition As Boolean
 
         '測定データファイル内容を探す
@@ -350,26 +350,26 @@ Public Class clsDataAccess
             If bCondition Then
                 ' The customer lookup below stops at the first customer whose number equals the
                 ' record's sCode. With no such customer, the customer fields stay blank.
-                tKokyaktuInf = cKokyakuData
+                tKokyakuInf = cKokyakuData
                 '顧客情報検索
                 For iKokyaku = 0 To (sArrKokyaku.Count - 1)
-                    tKokyaktuInf = CType(sArrKokyaku.Item(iKokyaku), KOKYAKU)
-                    If tData.sCode = tKokyaktuInf.sKokyakuNo Then
+                    tKokyakuInf = CType(sArrKokyaku.Item(iKokyaku), KOKYAKU)
+                    If tData.sCode = tKokyakuInf.sKokyakuNo Then
                         Exit For
                     End If
                 Next iKokyaku
-                If iKokyaku = sArrKokyaku.Count Then tKokyaktuInf = cKokyakuData
+                If iKokyaku = sArrKokyaku.Count Then tKokyakuInf = cKokyakuData
 
                 ReDim Preserve tKeisoku(iRow)
 
                 tKeisoku(iRow).sCode = tData.sCode
                 tKeisoku(iRow).sKeisokubi = tData.sKeisokubi
                 tKeisoku(iRow).sFileName = tData.sFileName
-                tKeisoku(iRow).sKanjiName = tKokyaktuInf.sKokyakuName
+                tKeisoku(iRow).sKanjiName = tKokyakuInf.sKokyakuName
                 tKeisoku(iRow).sSyubetu = tData.sSyubetu
-                tKeisoku(iRow).sKanaName = tKokyaktuInf.sKanaName
-                tKeisoku(iRow).sKatasiki = tKokyaktuInf.sPanelKata
-                tKeisoku(iRow).sPanelMaker = tKokyaktuInf.sPanelMaker
+                tKeisoku(iRow).sKanaName = tKokyakuInf.sKanaName
+                tKeisoku(iRow).sKatasiki = tKokyakuInf.sPanelKata
+                tKeisoku(iRow).sPanelMaker = tKokyakuInf.sPanelMaker
                 iRow += 1
             End If
         Next
@@ -404,7 +404,7 @@ Public Class clsDataAccess
         Dim bRet As Boolean = False
         Dim iRow As Integer = 0
         Dim tData As KEISOKU_DATA
-        Dim tKokyaktuInf As KOKYAKU
+        Dim tKokyakuInf As KOKYAKU
         Dim bCondition As Boolean
 
         '測定データファイル内容を探す
@@ -432,26 +432,26 @@ Public Class clsDataAccess
             End If
 
             If bCondition Then
-                tKokyaktuInf = cKokyakuData
+                tKokyakuInf = cKokyakuData
                 '顧客情報検索
                 For iKokyaku = 0 To (sArrKokyaku.Count - 1)
-                    tKokyaktuInf = CType(sArrKokyaku.Item(iKokyaku), KOKYAKU)
-                    If tData.sCode = tKokyaktuInf.sKokyakuNo Then
+                    tKokyakuInf = CType(sArrKokyaku.Item(iKokyaku), KOKYAKU)
+                    If tData.sCode = tKokyakuInf.sKokyakuNo Then
                         Exit For
                     End If
                 Next iKokyaku
-                If iKokyaku = sArrKokyaku.Count Then tKokyaktuInf = cKokyakuData
+                If iKokyaku = sArrKokyaku.Count Then tKokyakuInf = cKokyakuData
 
                 ReDim Preserve tKeisoku(iRow)
 
                 tKeisoku(iRow).sCode = tData.sCode
                 tKeisoku(iRow).sKeisokubi = tData.sKeisokubi
                 tKeisoku(iRow).sFileName = tData.sFileName
-                tKeisoku(iRow).sKanjiName = tKokyaktuInf.sKokyakuName
+                tKeisoku(iRow).sKanjiName = tKokyakuInf.sKokyakuName
                 tKeisoku(iRow).sSyubetu = tData.sSyubetu
-                tKeisoku(iRow).sKanaName = tKokyaktuInf.sKanaName
-                tKeisoku(iRow).sKatasiki = tKokyaktuInf.sPanelKata
-                tKeisoku(iRow).sPanelMaker = tKokyaktuInf.sPanelMaker
+                tKeisoku(iRow).sKanaName = tKokyakuInf.sKanaName
+                tKeisoku(iRow).sKatasiki = tKokyakuInf.sPanelKata
+                tKeisoku(iRow).sPanelMaker = tKokyakuInf.sPanelMaker
                 iRow += 1
             End If
         Next
@@ -548,29 +548,29 @@ Public Class clsDataAccess
     '顧客情報を取得する 2011/01/13
     Public Function GetKokyakuInfo(ByRef sKokyakuInfo As KOKYAKU, ByRef sArrKokyaku As ArrayList) As Boolean
         Dim i As Integer
-        Dim tKokyaktuInf As KOKYAKU
+        Dim tKokyakuInf As KOKYAKU
         Dim bRet As Boolean = False
 
         '顧客情報マトリックスから該当行を取得する
         For i = 0 To (sArrKokyaku.Count - 1)
-            tKokyaktuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
+            tKokyakuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
 
             ' Fields are copied into the caller's KOKYAKU only on a match, and the first match
             ' wins.
-            If sKokyakuInfo.sKokyakuNo = tKokyaktuInf.sKokyakuNo Then
-                sKokyakuInfo.sKokyakuName = tKokyaktuInf.sKokyakuName
-                sKokyakuInfo.sKanaName = tKokyaktuInf.sKanaName
-                sKokyakuInfo.sSetti = tKokyaktuInf.sSetti
-                sKokyakuInfo.sYuubin = tKokyaktuInf.sYuubin
-                sKokyakuInfo.sJyuusyo = tKokyaktuInf.sJyuusyo
-                sKokyakuInfo.sTel1 = tKokyaktuInf.sTel1
-                sKokyakuInfo.sTel2 = tKokyaktuInf.sTel2
-                sKokyakuInfo.sMail = tKokyaktuInf.sMail
-                sKokyakuInfo.sPanelMaker = tKokyaktuInf.sPanelMaker
-                sKokyakuInfo.sPanelKata = tKokyaktuInf.sPanelKata
-                sKokyakuInfo.sPawakonMaker = tKokyaktuInf.sPawakonMaker
-                sKokyakuInfo.sTourokubi = tKokyaktuInf.sTourokubi
-                sKokyakuInfo.sSettibi = tKokyaktuInf.sSettibi
+            If sKokyakuInfo.sKokyakuNo = tKokyakuInf.sKokyakuNo Then
+                sKokyakuInfo.sKokyakuName = tKokyakuInf.sKokyakuName
+                sKokyakuInfo.sKanaName = tKokyakuInf.sKanaName
+                sKokyakuInfo.sSetti = tKokyakuInf.sSetti
+                sKokyakuInfo.sYuubin = tKokyakuInf.sYuubin
+                sKokyakuInfo.sJyuusyo = tKokyakuInf.sJyuusyo
+                sKokyakuInfo.sTel1 = tKokyakuInf.sTel1
+                sKokyakuInfo.sTel2 = tKokyakuInf.sTel2
+                sKokyakuInfo.sMail = tKokyakuInf.sMail
+                sKokyakuInfo.sPanelMaker = tKokyakuInf.sPanelMaker
+                sKokyakuInfo.sPanelKata = tKokyakuInf.sPanelKata
+                sKokyakuInfo.sPawakonMaker = tKokyakuInf.sPawakonMaker
+                sKokyakuInfo.sTourokubi = tKokyakuInf.sTourokubi
+                sKokyakuInfo.sSettibi = tKokyakuInf.sSettibi
                 bRet = True
                 Exit For
             End If
@@ -581,46 +581,46 @@ Public Class clsDataAccess
 
     Public Function GetKokyakuName(ByVal iIdx As Integer, ByRef sArrLst As clsKokyakuList, ByRef sArrKokyaku As ArrayList) As Boolean
         Dim i As Integer
-        Dim tKokyaktuInf As KOKYAKU = Nothing
+        Dim tKokyakuInf As KOKYAKU = Nothing
         Dim bRet As Boolean = False
         Dim cDefine As New clsDefine()
         ' Characters 1 and 3 of the P_KANA_PARA entry serve as the start and end of the range.
         ' They are compared against the first character of each kana name.
         Dim sStartCharacter As String = cDefine.P_KANA_PARA(iIdx).Substring(1, 1)
         Dim sEndCharacter As String
-        Dim sAThousandTitle As String
+        Dim sExtraCharacter As String
         Dim bCondition As Boolean
 
         ' Group 9 ends at "ﾝ" instead of at its table entry. It also takes names that start with
         ' "ｦ", matched exactly rather than by range.
         If (iIdx = 9) Then
-            sAThousandTitle = "ｦ"
+            sExtraCharacter = "ｦ"
             sEndCharacter = "ﾝ"
         Else
             sEndCharacter = cDefine.P_KANA_PARA(iIdx).Substring(3, 1)
-            sAThousandTitle = ""
+            sExtraCharacter = ""
         End If
 
         '顧客情報マトリックスから該当行を取得する
         For i = 0 To (sArrKokyaku.Count - 1)
             bCondition = False
-            tKokyaktuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
+            tKokyakuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
 
             ' Every customer needs a kana name of at least one character, because an empty one
             ' makes Substring throw.
-            If sStartCharacter <= tKokyaktuInf.sKanaName.Substring(0, 1) And _
-                sEndCharacter >= tKokyaktuInf.sKanaName.Substring(0, 1) Then
+            If sStartCharacter <= tKokyakuInf.sKanaName.Substring(0, 1) And _
+                sEndCharacter >= tKokyakuInf.sKanaName.Substring(0, 1) Then
                 bCondition = True
             End If
 
-            If ((iIdx = 9) And (sAThousandTitle = tKokyaktuInf.sKanaName.Substring(0, 1))) Then
+            If ((iIdx = 9) And (sExtraCharacter = tKokyakuInf.sKanaName.Substring(0, 1))) Then
                 bCondition = True
             End If
 
             If bCondition = True Then
                 ' Matches are appended to sArrLst, which is not cleared here. The result is True
                 ' only when at least one customer was added.
-                sArrLst.Add(New clsKokyakuInfo(tKokyaktuInf.sKokyakuNo, tKokyaktuInf.sKokyakuName))
+                sArrLst.Add(New clsKokyakuInfo(tKokyakuInf.sKokyakuNo, tKokyakuInf.sKokyakuName))
                 bRet = True
             End If
 
@@ -637,7 +637,7 @@ Public Class clsDataAccess
     ''' <param name="sArrKokyaku">顧客情報のコレクション</param>
     Public Function GetKokyakuNameEN(ByVal iIdx As Integer, ByRef sArrLst As clsKokyakuList, ByRef sArrKokyaku As ArrayList) As Boolean
         Dim i As Integer
-        Dim tKokyaktuInf As KOKYAKU
+        Dim tKokyakuInf As KOKYAKU
         Dim bRet As Boolean = False
         Dim cDefine As New clsDefine()
         Dim sStartCharacter As String = String.Empty
@@ -666,28 +666,28 @@ Public Class clsDataAccess
         '顧客情報マトリックスから該当行を取得する
         For i = 0 To (sArrKokyaku.Count - 1)
             bCondition = False
-            tKokyaktuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
+            tKokyakuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
 
             If iIdx = 27 Then
-                If (sStartCharacter <= tKokyaktuInf.sKanaName.Substring(0, 1) And _
-                    sEndCharacter >= tKokyaktuInf.sKanaName.Substring(0, 1)) = False Then
+                If (sStartCharacter <= tKokyakuInf.sKanaName.Substring(0, 1) And _
+                    sEndCharacter >= tKokyakuInf.sKanaName.Substring(0, 1)) = False Then
 
-                    If (sStartCharacterB <= tKokyaktuInf.sKanaName.Substring(0, 1) And _
-                        sEndCharacterB >= tKokyaktuInf.sKanaName.Substring(0, 1)) = False Then
+                    If (sStartCharacterB <= tKokyakuInf.sKanaName.Substring(0, 1) And _
+                        sEndCharacterB >= tKokyakuInf.sKanaName.Substring(0, 1)) = False Then
                         bCondition = True
                     End If
                 End If
             ElseIf iIdx = 26 Then
-                If sStartCharacter <= tKokyaktuInf.sKanaName.Substring(0, 1) And _
-                    sEndCharacter >= tKokyaktuInf.sKanaName.Substring(0, 1) Then
+                If sStartCharacter <= tKokyakuInf.sKanaName.Substring(0, 1) And _
+                    sEndCharacter >= tKokyakuInf.sKanaName.Substring(0, 1) Then
                     bCondition = True
                 End If
-            ElseIf tKokyaktuInf.sKanaName.StartsWith(sEtc) Then
+            ElseIf tKokyakuInf.sKanaName.StartsWith(sEtc) Then
                 bCondition = True
             End If
 
             If bCondition = True Then
-                sArrLst.Add(New clsKokyakuInfo(tKokyaktuInf.sKokyakuNo, tKokyaktuInf.sKokyakuName))
+                sArrLst.Add(New clsKokyakuInfo(tKokyakuInf.sKokyakuNo, tKokyakuInf.sKokyakuName))
                 bRet = True
             End If
 
@@ -700,29 +700,29 @@ Public Class clsDataAccess
     '戻り値：True -> 設定成功 , False -> 設定失敗
     Public Function SetKokyakuInfo(ByRef sKokyakuInfo As KOKYAKU, ByRef sArrKokyaku As ArrayList) As Boolean
         Dim i As Integer
-        Dim tKokyaktuInf As KOKYAKU = Nothing
+        Dim tKokyakuInf As KOKYAKU = Nothing
         Dim bRet As Boolean = False
         Dim bDone As Boolean = False
         For i = 0 To (sArrKokyaku.Count - 1)
-            tKokyaktuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
-            If sKokyakuInfo.sKokyakuNo = tKokyaktuInf.sKokyakuNo Then
-                tKokyaktuInf.sKokyakuName = sKokyakuInfo.sKokyakuName
-                tKokyaktuInf.sKanaName = sKokyakuInfo.sKanaName
-                tKokyaktuInf.sSetti = sKokyakuInfo.sSetti
-                tKokyaktuInf.sYuubin = sKokyakuInfo.sYuubin
-                tKokyaktuInf.sJyuusyo = sKokyakuInfo.sJyuusyo
-                tKokyaktuInf.sTel1 = sKokyakuInfo.sTel1
-                tKokyaktuInf.sTel2 = sKokyakuInfo.sTel2
-                tKokyaktuInf.sMail = sKokyakuInfo.sMail
-                tKokyaktuInf.sPanelMaker = sKokyakuInfo.sPanelMaker
-                tKokyaktuInf.sPanelKata = sKokyakuInfo.sPanelKata
-                tKokyaktuInf.sPawakonMaker = sKokyakuInfo.sPawakonMaker
-                tKokyaktuInf.sTourokubi = sKokyakuInfo.sTourokubi
-                tKokyaktuInf.sSettibi = sKokyakuInfo.sSettibi
+            tKokyakuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
+            If sKokyakuInfo.sKokyakuNo = tKokyakuInf.sKokyakuNo Then
+                tKokyakuInf.sKokyakuName = sKokyakuInfo.sKokyakuName
+                tKokyakuInf.sKanaName = sKokyakuInfo.sKanaName
+                tKokyakuInf.sSetti = sKokyakuInfo.sSetti
+                tKokyakuInf.sYuubin = sKokyakuInfo.sYuubin
+                tKokyakuInf.sJyuusyo = sKokyakuInfo.sJyuusyo
+                tKokyakuInf.sTel1 = sKokyakuInfo.sTel1
+                tKokyakuInf.sTel2 = sKokyakuInfo.sTel2
+                tKokyakuInf.sMail = sKokyakuInfo.sMail
+                tKokyakuInf.sPanelMaker = sKokyakuInfo.sPanelMaker
+                tKokyakuInf.sPanelKata = sKokyakuInfo.sPanelKata
+                tKokyakuInf.sPawakonMaker = sKokyakuInfo.sPawakonMaker
+                tKokyakuInf.sTourokubi = sKokyakuInfo.sTourokubi
+                tKokyakuInf.sSettibi = sKokyakuInfo.sSettibi
                 ' Putting the updated copy back at the same index replaces the stored record
                 ' without moving it, so the file keeps its row order when saved.
                 sArrKokyaku.RemoveAt(i)
-                sArrKokyaku.Insert(i, tKokyaktuInf)
+                sArrKokyaku.Insert(i, tKokyakuInf)
                 bDone = True
                 bRet = True
                 Exit For
@@ -733,34 +733,34 @@ Public Class clsDataAccess
         ' returns True in both cases.
         If Not bDone Then
             '新規作成
-            tKokyaktuInf = New KOKYAKU
-            tKokyaktuInf.sKokyakuNo = sKokyakuInfo.sKokyakuNo
-            tKokyaktuInf.sKokyakuName = sKokyakuInfo.sKokyakuName
-            tKokyaktuInf.sKanaName = sKokyakuInfo.sKanaName
-            tKokyaktuInf.sSetti = sKokyakuInfo.sSetti
-            tKokyaktuInf.sYuubin = sKokyakuInfo.sYuubin
-            tKokyaktuInf.sJyuusyo = sKokyakuInfo.sJyuusyo
-            tKokyaktuInf.sTel1 = sKokyakuInfo.sTel1
-            tKokyaktuInf.sTel2 = sKokyakuInfo.sTel2
-            tKokyaktuInf.sMail = sKokyakuInfo.sMail
-            tKokyaktuInf.sPanelMaker = sKokyakuInfo.sPanelMaker
-            tKokyaktuInf.sPanelKata = sKokyakuInfo.sPanelKata
-            tKokyaktuInf.sPawakonMaker = sKokyakuInfo.sPawakonMaker
-            tKokyaktuInf.sTourokubi = sKokyakuInfo.sTourokubi
-            tKokyaktuInf.sSettibi = sKokyakuInfo.sSettibi
-            sArrKokyaku.Add(tKokyaktuInf)
+            tKokyakuInf = New KOKYAKU
+            tKokyakuInf.sKokyakuNo = sKokyakuInfo.sKokyakuNo
+            tKokyakuInf.sKokyakuName = sKokyakuInfo.sKokyakuName
+            tKokyakuInf.sKanaName = sKokyakuInfo.sKanaName
+            tKokyakuInf.sSetti = sKokyakuInfo.sSetti
+            tKokyakuInf.sYuubin = sKokyakuInfo.sYuubin
+            tKokyakuInf.sJyuusyo = sKokyakuInfo.sJyuusyo
+            tKokyakuInf.sTel1 = sKokyakuInfo.sTel1
+            tKokyakuInf.sTel2 = sKokyakuInfo.sTel2
+            tKokyakuInf.sMail = sKokyakuInfo.sMail
+            tKokyakuInf.sPanelMaker = sKokyakuInfo.sPanelMaker
+            tKokyakuInf.sPanelKata = sKokyakuInfo.sPanelKata
+            tKokyakuInf.sPawakonMaker = sKokyakuInfo.sPawakonMaker
+            tKokyakuInf.sTourokubi = sKokyakuInfo.sTourokubi
+            tKokyakuInf.sSettibi = sKokyakuInfo.sSettibi
+            sArrKokyaku.Add(tKokyakuInf)
             bRet = True
         End If
 
         Return bRet
     End Function
 
-    Public Function UpdateKokyaku(ByVal tKokyaku As KOKYAKU, ByRef sArrKokyoku As ArrayList, ByRef sMsg As String) As Boolean
+    Public Function UpdateKokyaku(ByVal tKokyaku As KOKYAKU, ByRef sArrKokyaku As ArrayList, ByRef sMsg As String) As Boolean
         Dim bRet As Boolean = False
 
         ' SetKokyakuInfo always returns True, so the result here depends only on the save.
-        If SetKokyakuInfo(tKokyaku, sArrKokyoku) Then
-            If SaveKokyakuTbl(sArrKokyoku) Then
+        If SetKokyakuInfo(tKokyaku, sArrKokyaku) Then
+            If SaveKokyakuTbl(sArrKokyaku) Then
                 bRet = True
             End If
         End If
@@ -771,13 +771,13 @@ Public Class clsDataAccess
     '顧客情報を削除する 2011/01/14
     Public Function DeleteKokyakuInf(ByRef sKokyakuCode As String, ByRef sArrKokyaku As ArrayList) As Boolean
         Dim i As Integer
-        Dim tKokyaktuInf As KOKYAKU
+        Dim tKokyakuInf As KOKYAKU
         Dim bRet As Boolean = False
 
         '顧客情報マトリックス内容を探す
         For i = 0 To (sArrKokyaku.Count - 1)
-            tKokyaktuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
-            If sKokyakuCode = tKokyaktuInf.sKokyakuNo Then
+            tKokyakuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
+            If sKokyakuCode = tKokyakuInf.sKokyakuNo Then
                 ' The loop must end right after RemoveAt for the same reason as in
                 ' DeleteKeisokuKanri. Measurement records that carry this customer number are left
                 ' in place.
@@ -795,17 +795,17 @@ Public Class clsDataAccess
     End Function
 
     '顧客情報の最大顧客コードを取得する 2011/01/14
-    Public Function GetKokyakuMaxCode(ByRef sCode As String, ByRef sArrKokyoku As ArrayList) As Boolean
+    Public Function GetKokyakuMaxCode(ByRef sCode As String, ByRef sArrKokyaku As ArrayList) As Boolean
         Dim i As Integer
         Dim iMax As Integer = 0
-        Dim tKokyaktuInf As KOKYAKU
+        Dim tKokyakuInf As KOKYAKU
         Dim bRet As Boolean = False
 
         '顧客情報マトリックスの大きいコードを探す
-        For i = 0 To (sArrKokyoku.Count - 1)
-            tKokyaktuInf = CType(sArrKokyoku.Item(i), KOKYAKU)
-            If iMax < Integer.Parse(tKokyaktuInf.sKokyakuNo) Then
-                iMax = Integer.Parse(tKokyaktuInf.sKokyakuNo)
+        For i = 0 To (sArrKokyaku.Count - 1)
+            tKokyakuInf = CType(sArrKokyaku.Item(i), KOKYAKU)
+            If iMax < Integer.Parse(tKokyakuInf.sKokyakuNo) Then
+                iMax = Integer.Parse(tKokyakuInf.sKokyakuNo)
             End If
         Next
         ' "000#" pads to at least four digits: 7 gives "0007" and 12345 gives "12345". This is the
