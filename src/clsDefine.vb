@@ -180,7 +180,7 @@ Public Class clsDefine
 
     Public Const P_CSV_DIR As String = "LIST\" '登録CSVファイルル格納パス
     Public Const P_CSV_SAVE_DIR As String = "CSV\"
-    Public Const P_CSV_UNKNOW_DIR As String = "UNKNOWN"
+    Public Const P_CSV_UNKNOWN_DIR As String = "UNKNOWN"
 
     Public Const P_LOG_DIR As String = "LOG\"
 
@@ -191,7 +191,7 @@ Public Class clsDefine
     ''' characters match, not only names of exactly eight.
     ''' </summary>
     Public Const P_CSV_DIRPTN As String = "????????" 'CSVを格納するディレクトリパターン("20131026"形式)
-    Public Const P_CSV_SERCHPTN As String = P_CSV_DIRPTN & ".CSV"
+    Public Const P_CSV_SEARCHPTN As String = P_CSV_DIRPTN & ".CSV"
 
     'Excelマクロファイル各種
     Public Const P_CSV_EXCEL_M_DIR As String = "EXCEL\base.xlsm"

@@ -137,7 +137,7 @@ Public Class frmInputCSV
             If sDate.Length <> clsDefine.P_CSV_DIRPTN.Length OrElse Not IsNumeric(sDate) Then Continue For
 
             Dim sFiles() As String = Nothing
-            If cFiles.pfGetFiles(sDirPath, clsDefine.P_CSV_SERCHPTN, sFiles) = False Then Continue For
+            If cFiles.pfGetFiles(sDirPath, clsDefine.P_CSV_SEARCHPTN, sFiles) = False Then Continue For
             Array.Sort(sFiles)
             For Each sFilePath As String In sFiles
                 Dim sFile As String = IO.Path.GetFileName(sFilePath)
@@ -195,7 +195,7 @@ Public Class frmInputCSV
 
         Dim cFiles As New clsFileIO()
         Dim cData As New clsDataAccess
-        Dim sDests() As String = {Application.StartupPath & "\..\CSV\", Application.StartupPath & "\..\" & clsDefine.P_CSV_UNKNOW_DIR & "\"}
+        Dim sDests() As String = {Application.StartupPath & "\..\CSV\", Application.StartupPath & "\..\" & clsDefine.P_CSV_UNKNOWN_DIR & "\"}
         Dim iCnt As Integer = 0
         Dim iSkip As Integer = 0
 
