@@ -39,9 +39,9 @@ Public Class clsDialog
     ' ドライブ選択用
     Public Function dlgDrive(ByVal cmbDrive As ComboBox, ByRef sSetPath As String) As Boolean
 
-        Dim iCouDrv As Integer = 0
+        Dim iDrvCnt As Integer = 0
         Dim sDrvARR() As String
-        Dim sNmeARR() As String
+        Dim sNameARR() As String
 
         dlgDrive = False
 
@@ -53,32 +53,32 @@ Public Class clsDialog
             cmbDrive.BeginUpdate()
 
             For Each Drv As DriveInfo In DriveInfo.GetDrives()
-                ReDim Preserve sDrvARR(iCouDrv)
-                ReDim Preserve sNmeARR(iCouDrv)
-                sDrvARR(iCouDrv) = Drv.Name
+                ReDim Preserve sDrvARR(iDrvCnt)
+                ReDim Preserve sNameARR(iDrvCnt)
+                sDrvARR(iDrvCnt) = Drv.Name
                 ' VolumeLabel throws on a drive that is not ready, such as an empty optical drive,
                 ' so a language text takes its place.
                 If Drv.IsReady Then
                     ' A label that cannot be read, as on a drive without access, takes the same text.
                     Try
-                        sNmeARR(iCouDrv) = Drv.VolumeLabel
+                        sNameARR(iDrvCnt) = Drv.VolumeLabel
                     Catch ex As Exception
-                        sNmeARR(iCouDrv) = clsLanguage.LanguageItemList(456)
+                        sNameARR(iDrvCnt) = clsLanguage.LanguageItemList(456)
                     End Try
                 Else
-                    sNmeARR(iCouDrv) = clsLanguage.LanguageItemList(456)
+                    sNameARR(iDrvCnt) = clsLanguage.LanguageItemList(456)
                 End If
                 ' An entry reads like "C:\ : System": the drive name, then the label.
-                cmbDrive.Items.Add(sDrvARR(iCouDrv) & " : " & sNmeARR(iCouDrv))
-                iCouDrv = iCouDrv + 1
+                cmbDrive.Items.Add(sDrvARR(iDrvCnt) & " : " & sNameARR(iDrvCnt))
+                iDrvCnt = iDrvCnt + 1
             Next
         Catch ex As Exception
         End Try
 
-        ' iCouDrv counts the drives added. With none, nothing is selected and the call returns
+        ' iDrvCnt counts the drives added. With none, nothing is selected and the call returns
         ' False. Otherwise sSetPath gets the first drive, which is the one selected.
         cmbDrive.EndUpdate()
-        If iCouDrv > 0 Then                       ' リストが取得できたとき
+        If iDrvCnt > 0 Then                       ' リストが取得できたとき
             cmbDrive.SelectedIndex = 0
             sSetPath = sDrvARR(0)
             dlgDrive = True

@@ -57,7 +57,7 @@ Public Class dlgKokyaku
 
     End Sub
 
-    Private Sub TabList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.SelectedIndexChanged
+    Private Sub TabList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.SelectedIndexChanged
 
         Dim iTab As Integer
         Dim lst As New ListBox

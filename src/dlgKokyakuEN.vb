@@ -48,9 +48,9 @@ Public Class dlgKokyakuEN
 
 #End Region
 
-#Region "dlgKokyaku Load Event"
+#Region "dlgKokyakuEN Load Event"
 
-  Private Sub dlgKokyaku_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+  Private Sub dlgKokyakuEN_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     ' OnceData Class Instance
     Dim DAController As New clsDataAccess
 
@@ -73,9 +73,9 @@ Public Class dlgKokyakuEN
 
 #End Region
 
-#Region "TabList Click Event"
+#Region "TabList SelectedIndexChanged Event"
 
-  Private Sub TabList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.SelectedIndexChanged
+  Private Sub TabList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabList.SelectedIndexChanged
     Dim iTablePos As Integer
     Dim objLst As New ListBox
 
