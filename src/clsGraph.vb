@@ -1,7 +1,4 @@
 Option Explicit On
-Imports System.Drawing.Drawing2D
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Button
 
 ''' <summary>
 ''' Holds the chart points and the report strings for each detail list row. All arrays are indexed

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Text
 
 Partial Public Class frmGraph
     Inherits System.Windows.Forms.Form

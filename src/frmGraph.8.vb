@@ -1,23 +1,6 @@
 Option Explicit On
 
 Imports StringTracerBtypePC.clsDefine
-Imports System.Drawing.Drawing2D
-
-Imports StringTracerBtypePC.clsHistory_DirectIO
-Imports StringTracerBtypePC.clsHistory_ReadOutFile
-
-Imports clsSERIAL.RS232C
-
-
-
-Imports StringTracerBtypePC.clsfrmGraph
-Imports Microsoft.VisualBasic.FileIO
-
-Imports StringTracerBtypePC.clsHistory_DirectIO.datelimitType
-
-Imports StringTracerBtypePC.clsMainDataWrite
-Imports System.Security.Cryptography
-
 Imports System.Windows.Forms.DataVisualization.Charting
 
 Partial Public Class frmGraph

@@ -1,6 +1,4 @@
 Option Explicit On
-Imports System.Data.OleDb
-Imports System.Windows.Forms.DataVisualization.Charting
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmGraph
