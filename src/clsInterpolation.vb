@@ -15,25 +15,25 @@ Public Class clsInterpolation
     Private fConvY(1) As Double
 
 
-    Public Function InterpolationCalZhyoNum(ByVal ln_iOrigZahyoNum As Integer, ByVal In_Magnif As Integer) As Integer
+    Public Function InterpolationCalZahyoNum(ByVal In_iOrigZahyoNum As Integer, ByVal In_Magnif As Integer) As Integer
 
         iMagnif = In_Magnif
 
         ' (n - 1) * m + 1 points, e.g. 5 points at magnification 4 give 5*4 - 3 = 17. Each of the
         ' 4 gaps gains 3 points, and shared end points are counted once.
-        iConvZahyoNum = ln_iOrigZahyoNum * iMagnif - (iMagnif - 1)
+        iConvZahyoNum = In_iOrigZahyoNum * iMagnif - (iMagnif - 1)
 
         Return (iConvZahyoNum)
 
     End Function
 
-    Public Sub InterpolationExeMain(ByVal ln_iOrigZahyoNum As Integer, _
+    Public Sub InterpolationExeMain(ByVal In_iOrigZahyoNum As Integer, _
               ByRef In_fOrigX() As Double, ByRef In_fOrigY() As Double, ByVal In_Magnif As Integer, ByVal In_iConvZahyoNum As Integer, _
               ByRef Ot_fConvX() As Double, ByRef Ot_fConvY() As Double)
 
         ' Init must run first: it sizes the stored arrays that Input copies into and
-        ' Interpolation2Itemt reads.
-        Call InterpolationInit(ln_iOrigZahyoNum, In_Magnif, In_iConvZahyoNum)
+        ' Interpolation2Item reads.
+        Call InterpolationInit(In_iOrigZahyoNum, In_Magnif, In_iConvZahyoNum)
 
         Call InterpolationInput(In_fOrigX, In_fOrigY)
 
@@ -41,10 +41,10 @@ Public Class clsInterpolation
 
     End Sub
 
-    Private Sub InterpolationInit(ByVal ln_iOrigZahyoNum As Integer, ByVal In_Magnif As Integer, ByVal In_iConvZahyoNum As Integer)
+    Private Sub InterpolationInit(ByVal In_iOrigZahyoNum As Integer, ByVal In_Magnif As Integer, ByVal In_iConvZahyoNum As Integer)
         Dim wIndex As Integer
 
-        iOrigZahyoNum = ln_iOrigZahyoNum
+        iOrigZahyoNum = In_iOrigZahyoNum
         ReDim fOrigX(iOrigZahyoNum)
         ReDim fOrigY(iOrigZahyoNum)
 
@@ -75,21 +75,21 @@ Public Class clsInterpolation
         Next
     End Sub
 
-    Private Sub InterpolationOutput(ByVal ln_iOrigZahyoNum As Integer, ByRef Ot_fConvX() As Double, ByRef Ot_fConvY() As Double)
+    Private Sub InterpolationOutput(ByVal In_iConvZahyoNum As Integer, ByRef Ot_fConvX() As Double, ByRef Ot_fConvY() As Double)
         Dim wOutputIndex As Integer
 
         wOutputIndex = 0
         ' Each pair of neighbouring points is one segment, and each segment starts on the end
-        ' point of the one before it. The output arrays need room for InterpolationCalZhyoNum
+        ' point of the one before it. The output arrays need room for InterpolationCalZahyoNum
         ' entries from index 0.
         Dim wIndex As Integer
         For wIndex = 0 To iOrigZahyoNum - 2
-            Call Interpolation2Itemt(wIndex, wIndex + 1, wOutputIndex, Ot_fConvX, Ot_fConvY)
+            Call Interpolation2Item(wIndex, wIndex + 1, wOutputIndex, Ot_fConvX, Ot_fConvY)
         Next
 
     End Sub
 
-    Private Sub Interpolation2Itemt(ByVal iStartPosX As Integer, ByVal iEndPosX As Integer, ByRef iOutPutIndex As Integer, _
+    Private Sub Interpolation2Item(ByVal iStartPosX As Integer, ByVal iEndPosX As Integer, ByRef iOutPutIndex As Integer, _
               ByRef Ot_fConvX() As Double, ByRef Ot_fConvY() As Double)
         Dim fDeltX As Double
         Dim i_x As Integer

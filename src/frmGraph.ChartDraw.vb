@@ -625,7 +625,7 @@ Partial Public Class frmGraph
                         sImax = 2
                         ' sImax is fixed at 2 and the point count after smoothing comes from
                         ' clsProc. The arrays get sPmax + 1 elements.
-                        sPmax = clsProc.InterpolationCalZhyoNum(PtCounter, sImax)
+                        sPmax = clsProc.InterpolationCalZahyoNum(PtCounter, sImax)
                         ReDim Preserve sTmpX(sPmax)                     '補間後のポイント数変更
                         ReDim Preserve sTmpY(sPmax)
                         clsProc.InterpolationExeMain(PtCounter, XPos, YPos, sImax, sPmax, sTmpX, sTmpY)

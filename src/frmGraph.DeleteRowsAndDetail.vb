@@ -13,7 +13,6 @@ Partial Public Class frmGraph
     '***************************************
     Private Sub st1000_500JdgGridDisp()
         Try
-            Dim iColor As Integer                           '設定項目の背景色変更
 
             Dim Grid As DataGridView = GridKihonData        '基本データ一覧
             Dim ColmNum As Integer          '基本データグリッド 判定結果カラム番号

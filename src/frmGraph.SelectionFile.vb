@@ -432,32 +432,32 @@ Partial Public Class frmGraph
     Private Sub SelSaveCsvSetProc(ByRef sCsvRead() As String, ByVal iDataMax As Integer)
         Try
             Call SelSaveCsvSetProcClr()
-            Call SelSaveCsvSetProc0(sCsvRead(1))
-            Call SelSaveCsvSetProc1(sCsvRead(2))
-            Call SelSaveCsvSetProc2(sCsvRead(3))
-            Call SelSaveCsvSetProc3()
+            Call SelSaveCsvSetKokyakuName(sCsvRead(1))
+            Call SelSaveCsvSetKokyakuCode(sCsvRead(2))
+            Call SelSaveCsvSetKeisokubi(sCsvRead(3))
+            Call SelSaveCsvSetKihonIchiran()
             ' Runs before the comparison rows are filled, because that step shows the grid only
             ' when chkHikaku is already checked.
-            Call SelSaveCsvSetProc4(sCsvRead(4), sCsvRead(5))
-            Call SelSaveCsvSetProc5(sCsvRead(6))
+            Call SelSaveCsvSetHikakuChk(sCsvRead(4), sCsvRead(5))
+            Call SelSaveCsvSetKokyakuChk(sCsvRead(6))
             ' 34 = 13 + 20: the comparison block starts right after the fixed 20-line basic-data
             ' block.
-            Call SelSaveCsvSetProc6(sCsvRead, 34, sCsvRead(33))
-            Call SelSaveCsvSetProc7(sCsvRead, 13, sCsvRead(12))
-            Call SelSaveCsvSetProc8(sCsvRead(11))
-            Call SelSaveCsvSetProc9(sCsvRead(7))
-            Call SelSaveCsvSetProc10(sCsvRead(8))
-            Call SelSaveCsvSetProc11(sCsvRead(9))
-            Call SelSaveCsvSetProc12(sCsvRead(10))
-            Call SelSaveCsvSetProc13(sCsvRead(7), sCsvRead(8), sCsvRead(9), sCsvRead(10))
-            Call SelSaveCsvSetProc14()
+            Call SelSaveCsvSetHikakuData(sCsvRead, 34, sCsvRead(33))
+            Call SelSaveCsvSetKihonData(sCsvRead, 13, sCsvRead(12))
+            Call SelSaveCsvSetSelStCnt(sCsvRead(11))
+            Call SelSaveCsvSetIVTokusei(sCsvRead(7))
+            Call SelSaveCsvSetPVTokusei(sCsvRead(8))
+            Call SelSaveCsvSetKihonDataChk(sCsvRead(9))
+            Call SelSaveCsvSetKisoTokusei(sCsvRead(10))
+            Call SelSaveCsvSetChkVisible(sCsvRead(7), sCsvRead(8), sCsvRead(9), sCsvRead(10))
+            Call SelSaveCsvSetClearSelection()
 
 
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc0(ByVal sInput As String)
+    Private Sub SelSaveCsvSetKokyakuName(ByVal sInput As String)
         Try
             txtKokyakuName.Text = sInput
 
@@ -465,7 +465,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc1(ByVal sInput As String)
+    Private Sub SelSaveCsvSetKokyakuCode(ByVal sInput As String)
         Try
             txtKokyakuCodeText = sInput
 
@@ -473,7 +473,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc2(ByVal sInput As String)
+    Private Sub SelSaveCsvSetKeisokubi(ByVal sInput As String)
         Try
             txtKeisokubi.Text = sInput
 
@@ -481,14 +481,14 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc3()
+    Private Sub SelSaveCsvSetKihonIchiran()
         Try
             DispKihonIchiran()
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc4(ByVal sInputKihPath As String, ByVal sInputHikakuCbx As String)
+    Private Sub SelSaveCsvSetHikakuChk(ByVal sInputKihPath As String, ByVal sInputHikakuCbx As String)
         Dim sCbx As String()
         Dim bChk As Boolean
         Try
@@ -524,7 +524,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc5(ByVal sInput As String)
+    Private Sub SelSaveCsvSetKokyakuChk(ByVal sInput As String)
         Try
             Dim sCbx As String()
             sCbx = Split(sInput, ",")
@@ -547,7 +547,7 @@ Partial Public Class frmGraph
     ''' Adds sRowNum rows starting at line iIndex. Each row's field count sets how many cells are
     ''' filled, and it must not exceed the grid's columns.
     ''' </summary>
-    Private Sub SelSaveCsvSetProc6(ByRef sCsvRead() As String, ByVal iIndex As Integer, ByVal sRowNum As String)
+    Private Sub SelSaveCsvSetHikakuData(ByRef sCsvRead() As String, ByVal iIndex As Integer, ByVal sRowNum As String)
         Try
             Dim iRowCnt1 As Integer
             Dim sRowData As String()
@@ -624,7 +624,7 @@ Partial Public Class frmGraph
     ''' <summary>
     ''' Cells 2-5 are rebuilt from "value_color_readonly". Other cells take the text as is.
     ''' </summary>
-    Private Sub SelSaveCsvSetProc7(ByRef sCsvRead() As String, ByVal iIndex As Integer, ByVal sRowNum As String)
+    Private Sub SelSaveCsvSetKihonData(ByRef sCsvRead() As String, ByVal iIndex As Integer, ByVal sRowNum As String)
         '******************************************************************************
         '基本データ表の設定値を情報コントロールへ設定
         '******************************************************************************
@@ -744,7 +744,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc8(ByVal sInputSelCnt As String)
+    Private Sub SelSaveCsvSetSelStCnt(ByVal sInputSelCnt As String)
         Try
             selectStCount = Int32.Parse(sInputSelCnt)
             Call DispSyousai(chkKisoTokuseiSetei.Checked And Not chkKihonDataSetei.Checked)
@@ -754,7 +754,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc9(ByVal sInput As String)
+    Private Sub SelSaveCsvSetIVTokusei(ByVal sInput As String)
         Dim sCbx As String()
         Try
             sCbx = Split(sInput, ",")
@@ -771,7 +771,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc10(ByVal sInput As String)
+    Private Sub SelSaveCsvSetPVTokusei(ByVal sInput As String)
         Dim sCbx As String()
         Try
             sCbx = Split(sInput, ",")
@@ -786,7 +786,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc11(ByVal sInput As String)
+    Private Sub SelSaveCsvSetKihonDataChk(ByVal sInput As String)
         Dim sCbx As String()
         Try
             sCbx = Split(sInput, ",")
@@ -801,7 +801,7 @@ Partial Public Class frmGraph
             Throw
         End Try
     End Sub
-    Private Sub SelSaveCsvSetProc12(ByVal sInput As String)
+    Private Sub SelSaveCsvSetKisoTokusei(ByVal sInput As String)
         Dim sCbx As String()
         Try
             sCbx = Split(sInput, ",")

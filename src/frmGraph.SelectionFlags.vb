@@ -6,7 +6,7 @@ Partial Public Class frmGraph
     ''' Each argument is comma-separated, and only its second field, matched exactly against "True",
     ''' makes the matching checkbox visible.
     ''' </summary>
-    Private Sub SelSaveCsvSetProc13(ByVal sInputIV As String, ByVal sInputPV As String, ByVal sInputSK As String, ByVal sInputKZ As String)
+    Private Sub SelSaveCsvSetChkVisible(ByVal sInputIV As String, ByVal sInputPV As String, ByVal sInputSK As String, ByVal sInputKZ As String)
         Try
             Dim temp As String
             temp = Split(sInputIV, ",")(1)
@@ -40,7 +40,7 @@ Partial Public Class frmGraph
         End Try
     End Sub
 
-    Private Sub SelSaveCsvSetProc14()
+    Private Sub SelSaveCsvSetClearSelection()
         Try
             ' GridSyousai is not included here; its selection stays.
             GridKihon.ClearSelection()
