@@ -432,7 +432,7 @@ Partial Public Class frmGraph
 
     Private Sub btnHikakuAdd_Click(sender As Object, e As EventArgs) Handles btnHikakuAdd.Click
         Try
-            If bHikakAddEn = False Then
+            If bHikakuAddEn = False Then
                 Return
             End If
 

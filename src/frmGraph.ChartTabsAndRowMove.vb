@@ -513,7 +513,7 @@ Partial Public Class frmGraph
             chkKisoTokuseiSetei.Visible = False
             chkCsvOut.Visible = False
             lblSaidaiHirituSetei.Visible = False
-            lblSaidaihorituMidasiSetei.Visible = False
+            lblSaidaiHirituMidasiSetei.Visible = False
             lblSaidaiHirituTaniSetei.Visible = False
 
             bChkBoxEventMsk = True
@@ -529,7 +529,7 @@ Partial Public Class frmGraph
             chkKisoTokusei.Visible = False
             chkHokan.Visible = False
             lblSaidaiHiritu.Visible = False
-            lblSaidaihorituMidasi.Visible = False
+            lblSaidaiHirituMidasi.Visible = False
             lblSaidaiHirituTani.Visible = False
 
         Catch ex As Exception
@@ -611,7 +611,7 @@ Partial Public Class frmGraph
 
         Try
             bKihonAddEn = False
-            bHikakAddEn = False
+            bHikakuAddEn = False
             bKihonDelEn = False
 
         Catch ex As Exception
@@ -629,17 +629,17 @@ Partial Public Class frmGraph
                 Case 0
 
                     bKihonAddEn = True
-                    bHikakAddEn = False
+                    bHikakuAddEn = False
                     bKihonDelEn = False
                 Case 1
 
                     bKihonAddEn = False
-                    bHikakAddEn = True
+                    bHikakuAddEn = True
                     bKihonDelEn = False
                 Case 2
 
                     bKihonAddEn = False
-                    bHikakAddEn = False
+                    bHikakuAddEn = False
                     bKihonDelEn = True
             End Select
 

@@ -295,7 +295,7 @@ Partial Public Class frmGraph
                 chkKihonData.Visible = chkKihonDataSetei.Visible
                 chkKisoTokusei.Visible = chkKisoTokuseiSetei.Visible
                 lblSaidaiHiritu.Visible = lblSaidaiHirituSetei.Visible
-                lblSaidaihorituMidasi.Visible = lblSaidaihorituMidasiSetei.Visible
+                lblSaidaiHirituMidasi.Visible = lblSaidaiHirituMidasiSetei.Visible
                 lblSaidaiHirituTani.Visible = lblSaidaiHirituTaniSetei.Visible
             Else
                 '逆のコピー
@@ -311,7 +311,7 @@ Partial Public Class frmGraph
                 chkKihonDataSetei.Visible = chkKihonData.Visible
                 chkKisoTokuseiSetei.Visible = chkKisoTokusei.Visible
                 lblSaidaiHirituSetei.Visible = lblSaidaiHiritu.Visible
-                lblSaidaihorituMidasiSetei.Visible = lblSaidaihorituMidasi.Visible
+                lblSaidaiHirituMidasiSetei.Visible = lblSaidaiHirituMidasi.Visible
                 lblSaidaiHirituTaniSetei.Visible = lblSaidaiHirituTani.Visible
             End If
         Catch ex As Exception
@@ -682,7 +682,7 @@ Partial Public Class frmGraph
         Try
             ' Both cells sit on one row. Each call moves iXpos right by its width, so iXpos ends
             ' at XMrg + 460 and iYpos is unchanged.
-            pd_PrintSetteiCellSet(lblKoyakuName.Text, iXpos, iYpos, 60, OneRowHigh, bComHeaderColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraKo)
+            pd_PrintSetteiCellSet(lblKokyakuName.Text, iXpos, iYpos, 60, OneRowHigh, bComHeaderColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraKo)
             pd_PrintSetteiCellSet(txtKokyakuName.Text, iXpos, iYpos, 400, OneRowHigh, bComCellColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraKo)
         Catch ex As Exception
             Throw
@@ -717,7 +717,7 @@ Partial Public Class frmGraph
                 pd_PrintSetteiCellSet(chk_Box(i).Text, iXpos, iYpos, iCellW1, OneRowHigh, bComHeaderColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraTo)
             Next
             pd_PrintSetteiCellSet(chk_Box(3).Text, iXpos, iYpos, iCellW2, OneRowHigh, bComHeaderColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraTo)
-            pd_PrintSetteiCellSet(lblSaidaihorituMidasiSetei.Text, iXpos, iYpos, iCellW3, OneRowHigh, bComHeaderColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraTo)
+            pd_PrintSetteiCellSet(lblSaidaiHirituMidasiSetei.Text, iXpos, iYpos, iCellW3, OneRowHigh, bComHeaderColor, sComFontType, CType(iComFontSize, String), iComFontColor, pComCellLnCor, 0, gGraTo)
             '改行した次の行の座標へ移動
             iYpos = iYpos + OneRowHigh
             ' Back to the same start x so the values line up under the headings.

@@ -11,7 +11,7 @@ Partial Class frmGraph
     Friend WithEvents chkHikaku As System.Windows.Forms.CheckBox
     Friend WithEvents chkKokyaku As System.Windows.Forms.CheckBox
     Friend WithEvents txtKokyakuName As System.Windows.Forms.TextBox
-    Friend WithEvents lblKoyakuName As System.Windows.Forms.Label
+    Friend WithEvents lblKokyakuName As System.Windows.Forms.Label
     Friend WithEvents txtKeisokubi As System.Windows.Forms.TextBox
     Friend WithEvents Label24 As System.Windows.Forms.Label
     Friend WithEvents btnKokyakuShow As System.Windows.Forms.Button
@@ -25,7 +25,7 @@ Partial Class frmGraph
     Friend WithEvents GridKihonData As System.Windows.Forms.DataGridView
     Friend WithEvents lblSaidaiHirituTani As System.Windows.Forms.Label
     Friend WithEvents lblSaidaiHiritu As System.Windows.Forms.Label
-    Friend WithEvents lblSaidaihorituMidasi As System.Windows.Forms.Label
+    Friend WithEvents lblSaidaiHirituMidasi As System.Windows.Forms.Label
     Friend WithEvents chkKisoTokusei As System.Windows.Forms.CheckBox
     Friend WithEvents chkKihonData As System.Windows.Forms.CheckBox
     Friend WithEvents chkPVTokusei As System.Windows.Forms.CheckBox

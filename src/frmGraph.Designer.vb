@@ -103,7 +103,7 @@ Partial Class frmGraph
     Me.chkHikaku = New System.Windows.Forms.CheckBox()
     Me.chkKokyaku = New System.Windows.Forms.CheckBox()
     Me.txtKokyakuName = New System.Windows.Forms.TextBox()
-    Me.lblKoyakuName = New System.Windows.Forms.Label()
+    Me.lblKokyakuName = New System.Windows.Forms.Label()
     Me.txtKeisokubi = New System.Windows.Forms.TextBox()
     Me.Label24 = New System.Windows.Forms.Label()
     Me.btnKokyakuShow = New System.Windows.Forms.Button()
@@ -131,7 +131,7 @@ Partial Class frmGraph
     Me.chkCsvOut = New System.Windows.Forms.CheckBox()
     Me.lblSaidaiHirituTaniSetei = New System.Windows.Forms.Label()
     Me.lblSaidaiHirituSetei = New System.Windows.Forms.Label()
-    Me.lblSaidaihorituMidasiSetei = New System.Windows.Forms.Label()
+    Me.lblSaidaiHirituMidasiSetei = New System.Windows.Forms.Label()
     Me.chkKisoTokuseiSetei = New System.Windows.Forms.CheckBox()
     Me.chkKihonDataSetei = New System.Windows.Forms.CheckBox()
     Me.chkPVTokuseiSetei = New System.Windows.Forms.CheckBox()
@@ -172,7 +172,7 @@ Partial Class frmGraph
     Me.btnPrintGrh = New System.Windows.Forms.Button()
     Me.lblSaidaiHirituTani = New System.Windows.Forms.Label()
     Me.lblSaidaiHiritu = New System.Windows.Forms.Label()
-    Me.lblSaidaihorituMidasi = New System.Windows.Forms.Label()
+    Me.lblSaidaiHirituMidasi = New System.Windows.Forms.Label()
     Me.chkKihonData = New System.Windows.Forms.CheckBox()
     Me.chkKisoTokusei = New System.Windows.Forms.CheckBox()
     Me.chkIVTokusei = New System.Windows.Forms.CheckBox()
@@ -511,14 +511,14 @@ Partial Class frmGraph
     Me.txtKokyakuName.Size = New System.Drawing.Size(300, 19)
     Me.txtKokyakuName.TabIndex = 2
     '
-    'lblKoyakuName
+    'lblKokyakuName
     '
-    Me.lblKoyakuName.AutoSize = True
-    Me.lblKoyakuName.Location = New System.Drawing.Point(6, 10)
-    Me.lblKoyakuName.Name = "lblKoyakuName"
-    Me.lblKoyakuName.Size = New System.Drawing.Size(41, 12)
-    Me.lblKoyakuName.TabIndex = 0
-    Me.lblKoyakuName.Text = "顧客名"
+    Me.lblKokyakuName.AutoSize = True
+    Me.lblKokyakuName.Location = New System.Drawing.Point(6, 10)
+    Me.lblKokyakuName.Name = "lblKokyakuName"
+    Me.lblKokyakuName.Size = New System.Drawing.Size(41, 12)
+    Me.lblKokyakuName.TabIndex = 0
+    Me.lblKokyakuName.Text = "顧客名"
     '
     'txtKeisokubi
     '
@@ -668,7 +668,7 @@ Partial Class frmGraph
     Me.TabPage1.Controls.Add(Me.chkCsvOut)
     Me.TabPage1.Controls.Add(Me.lblSaidaiHirituTaniSetei)
     Me.TabPage1.Controls.Add(Me.lblSaidaiHirituSetei)
-    Me.TabPage1.Controls.Add(Me.lblSaidaihorituMidasiSetei)
+    Me.TabPage1.Controls.Add(Me.lblSaidaiHirituMidasiSetei)
     Me.TabPage1.Controls.Add(Me.chkKisoTokuseiSetei)
     Me.TabPage1.Controls.Add(Me.chkKihonDataSetei)
     Me.TabPage1.Controls.Add(Me.chkPVTokuseiSetei)
@@ -682,7 +682,7 @@ Partial Class frmGraph
     Me.TabPage1.Controls.Add(Me.btnHikakuAdd)
     Me.TabPage1.Controls.Add(Me.btnKihonAdd)
     Me.TabPage1.Controls.Add(Me.btnClose)
-    Me.TabPage1.Controls.Add(Me.lblKoyakuName)
+    Me.TabPage1.Controls.Add(Me.lblKokyakuName)
     Me.TabPage1.Controls.Add(Me.lblSyousai)
     Me.TabPage1.Controls.Add(Me.txtKokyakuName)
     Me.TabPage1.Controls.Add(Me.Label24)
@@ -779,14 +779,14 @@ Partial Class frmGraph
     Me.lblSaidaiHirituSetei.TabIndex = 96
     Me.lblSaidaiHirituSetei.Text = "0.83"
     '
-    'lblSaidaihorituMidasiSetei
+    'lblSaidaiHirituMidasiSetei
     '
-    Me.lblSaidaihorituMidasiSetei.AutoSize = True
-    Me.lblSaidaihorituMidasiSetei.Location = New System.Drawing.Point(844, 38)
-    Me.lblSaidaihorituMidasiSetei.Name = "lblSaidaihorituMidasiSetei"
-    Me.lblSaidaihorituMidasiSetei.Size = New System.Drawing.Size(89, 12)
-    Me.lblSaidaihorituMidasiSetei.TabIndex = 95
-    Me.lblSaidaihorituMidasiSetei.Text = "最大電力量比率"
+    Me.lblSaidaiHirituMidasiSetei.AutoSize = True
+    Me.lblSaidaiHirituMidasiSetei.Location = New System.Drawing.Point(844, 38)
+    Me.lblSaidaiHirituMidasiSetei.Name = "lblSaidaiHirituMidasiSetei"
+    Me.lblSaidaiHirituMidasiSetei.Size = New System.Drawing.Size(89, 12)
+    Me.lblSaidaiHirituMidasiSetei.TabIndex = 95
+    Me.lblSaidaiHirituMidasiSetei.Text = "最大電力量比率"
     '
     'chkKisoTokuseiSetei
     '
@@ -1031,7 +1031,7 @@ Partial Class frmGraph
     Me.TabPage2.Controls.Add(Me.btnPrintGrh)
     Me.TabPage2.Controls.Add(Me.lblSaidaiHirituTani)
     Me.TabPage2.Controls.Add(Me.lblSaidaiHiritu)
-    Me.TabPage2.Controls.Add(Me.lblSaidaihorituMidasi)
+    Me.TabPage2.Controls.Add(Me.lblSaidaiHirituMidasi)
     Me.TabPage2.Controls.Add(Me.chkKihonData)
     Me.TabPage2.Controls.Add(Me.chkKisoTokusei)
     Me.TabPage2.Controls.Add(Me.chkIVTokusei)
@@ -1143,15 +1143,15 @@ Partial Class frmGraph
     Me.lblSaidaiHiritu.TextAlign = System.Drawing.ContentAlignment.MiddleRight
     Me.lblSaidaiHiritu.Visible = False
     '
-    'lblSaidaihorituMidasi
+    'lblSaidaiHirituMidasi
     '
-    Me.lblSaidaihorituMidasi.AutoSize = True
-    Me.lblSaidaihorituMidasi.Location = New System.Drawing.Point(16, 54)
-    Me.lblSaidaihorituMidasi.Name = "lblSaidaihorituMidasi"
-    Me.lblSaidaihorituMidasi.Size = New System.Drawing.Size(89, 12)
-    Me.lblSaidaihorituMidasi.TabIndex = 0
-    Me.lblSaidaihorituMidasi.Text = "最大電力量比率"
-    Me.lblSaidaihorituMidasi.Visible = False
+    Me.lblSaidaiHirituMidasi.AutoSize = True
+    Me.lblSaidaiHirituMidasi.Location = New System.Drawing.Point(16, 54)
+    Me.lblSaidaiHirituMidasi.Name = "lblSaidaiHirituMidasi"
+    Me.lblSaidaiHirituMidasi.Size = New System.Drawing.Size(89, 12)
+    Me.lblSaidaiHirituMidasi.TabIndex = 0
+    Me.lblSaidaiHirituMidasi.Text = "最大電力量比率"
+    Me.lblSaidaiHirituMidasi.Visible = False
     '
     'chkKihonData
     '

@@ -17,7 +17,7 @@ Partial Public Class frmGraph
             TabControl1.TabPages(0).Text = LanguageItemList(557).ToString '基本条件
             TabControl1.TabPages(1).Text = LanguageItemList(558).ToString '詳細情報
 
-            lblKoyakuName.Text = LanguageItemList(240).ToString '顧客名
+            lblKokyakuName.Text = LanguageItemList(240).ToString '顧客名
             Label24.Text = LanguageItemList(241).ToString '計測日
 
             ' These fields are disabled, so their values come only from the customer and date
@@ -74,7 +74,7 @@ Partial Public Class frmGraph
             chkKihonDataSetei.Text = LanguageItemList(274).ToString '基本データ
             chkKisoTokuseiSetei.Text = LanguageItemList(275).ToString '基礎特性
 
-            lblSaidaihorituMidasiSetei.Text = LanguageItemList(276).ToString '最大頻度
+            lblSaidaiHirituMidasiSetei.Text = LanguageItemList(276).ToString '最大頻度
             lblSaidaiHirituTaniSetei.Text = LanguageItemList(277).ToString '最大頻度
             lblSaidaiHirituSetei.Text = ""
 
@@ -137,7 +137,7 @@ Partial Public Class frmGraph
             chkKihonData.Text = LanguageItemList(274).ToString '基本データ
             chkKisoTokusei.Text = LanguageItemList(275).ToString '基礎特性
 
-            lblSaidaihorituMidasi.Text = LanguageItemList(276).ToString '最大頻度
+            lblSaidaiHirituMidasi.Text = LanguageItemList(276).ToString '最大頻度
             lblSaidaiHirituTani.Text = LanguageItemList(277).ToString '最大頻度
             lblSaidaiHiritu.Text = ""
 

@@ -27,7 +27,7 @@ Partial Public Class frmGraph
     Friend WithEvents btnGraphDraw As System.Windows.Forms.Button
     Friend WithEvents lblLegendTxt As System.Windows.Forms.Label
     Friend WithEvents lblMsgChart As System.Windows.Forms.Label
-    Friend WithEvents lblSaidaihorituMidasiSetei As System.Windows.Forms.Label
+    Friend WithEvents lblSaidaiHirituMidasiSetei As System.Windows.Forms.Label
     Friend WithEvents chkKisoTokuseiSetei As System.Windows.Forms.CheckBox
     Friend WithEvents chkKihonDataSetei As System.Windows.Forms.CheckBox
     Friend WithEvents chkPVTokuseiSetei As System.Windows.Forms.CheckBox
@@ -159,7 +159,7 @@ Partial Public Class frmGraph
     Dim pComCellLnCor As Pen
     Dim myRec As Rectangle
     Dim bKihonAddEn As Boolean
-    Dim bHikakAddEn As Boolean
+    Dim bHikakuAddEn As Boolean
     Dim bKihonDelEn As Boolean
 
     ''' <summary>
@@ -179,5 +179,5 @@ Partial Public Class frmGraph
     ''' differ in size.
     ''' </summary>
     Const _HEADER_FONT_SIZE As Integer = 7
-    Const _COLUME_FONT_SIZE As Integer = 7
+    Const _COLUMN_FONT_SIZE As Integer = 7
 End Class
