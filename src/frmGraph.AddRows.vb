@@ -97,10 +97,6 @@ Partial Public Class frmGraph
 
             GridHikaku.Rows.Clear()
 
-            If txtKokyakuCodeText <> "" Then
-                sKokyaku = txtKokyakuCodeText
-            End If
-
             ' An empty date box passes an empty string as the date.
             If txtKeisokubi.Text <> "" Then
                 sKeisokubi = clsLanguage.DispDateToDirString(txtKeisokubi.Text.Trim)

@@ -13,7 +13,7 @@ Partial Class frmGraph
     Friend WithEvents txtKokyakuName As System.Windows.Forms.TextBox
     Friend WithEvents lblKokyakuName As System.Windows.Forms.Label
     Friend WithEvents txtKeisokubi As System.Windows.Forms.TextBox
-    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents lblKeisokubi As System.Windows.Forms.Label
     Friend WithEvents btnKokyakuShow As System.Windows.Forms.Button
     Friend WithEvents btnKeisokuShow As System.Windows.Forms.Button
     Friend WithEvents btnGraphDisp As System.Windows.Forms.Button

@@ -105,7 +105,7 @@ Partial Class frmGraph
     Me.txtKokyakuName = New System.Windows.Forms.TextBox()
     Me.lblKokyakuName = New System.Windows.Forms.Label()
     Me.txtKeisokubi = New System.Windows.Forms.TextBox()
-    Me.Label24 = New System.Windows.Forms.Label()
+    Me.lblKeisokubi = New System.Windows.Forms.Label()
     Me.btnKokyakuShow = New System.Windows.Forms.Button()
     Me.btnKeisokuShow = New System.Windows.Forms.Button()
     Me.btnGraphDisp = New System.Windows.Forms.Button()
@@ -527,14 +527,14 @@ Partial Class frmGraph
     Me.txtKeisokubi.Size = New System.Drawing.Size(300, 19)
     Me.txtKeisokubi.TabIndex = 4
     '
-    'Label24
+    'lblKeisokubi
     '
-    Me.Label24.AutoSize = True
-    Me.Label24.Location = New System.Drawing.Point(6, 37)
-    Me.Label24.Name = "Label24"
-    Me.Label24.Size = New System.Drawing.Size(41, 12)
-    Me.Label24.TabIndex = 0
-    Me.Label24.Text = "測定日"
+    Me.lblKeisokubi.AutoSize = True
+    Me.lblKeisokubi.Location = New System.Drawing.Point(6, 37)
+    Me.lblKeisokubi.Name = "lblKeisokubi"
+    Me.lblKeisokubi.Size = New System.Drawing.Size(41, 12)
+    Me.lblKeisokubi.TabIndex = 0
+    Me.lblKeisokubi.Text = "測定日"
     '
     'btnKokyakuShow
     '
@@ -685,7 +685,7 @@ Partial Class frmGraph
     Me.TabPage1.Controls.Add(Me.lblKokyakuName)
     Me.TabPage1.Controls.Add(Me.lblSyousai)
     Me.TabPage1.Controls.Add(Me.txtKokyakuName)
-    Me.TabPage1.Controls.Add(Me.Label24)
+    Me.TabPage1.Controls.Add(Me.lblKeisokubi)
     Me.TabPage1.Controls.Add(Me.txtKeisokubi)
     Me.TabPage1.Controls.Add(Me.btnKokyakuShow)
     Me.TabPage1.Controls.Add(Me.btnKeisokuShow)

@@ -18,7 +18,7 @@ Partial Public Class frmGraph
             TabControl1.TabPages(1).Text = LanguageItemList(558).ToString '詳細情報
 
             lblKokyakuName.Text = LanguageItemList(240).ToString '顧客名
-            Label24.Text = LanguageItemList(241).ToString '計測日
+            lblKeisokubi.Text = LanguageItemList(241).ToString '計測日
 
             ' These fields are disabled, so their values come only from the customer and date
             ' dialogs.
