@@ -589,8 +589,8 @@ Partial Public Class frmGraph
                     row.Cells(9).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     row.Cells(9).Value = GridIchiran.Item(8, SelRowIndex).Value
 
-                    row.Cells(_CELL_ROWS_HEIGHT).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-                    row.Cells(_CELL_ROWS_HEIGHT).Value = GridIchiran.Item(7, SelRowIndex).Value
+                    row.Cells(12).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    row.Cells(12).Value = GridIchiran.Item(7, SelRowIndex).Value
 
                     row.Cells(13).Value = GridIchiran.Item(6, SelRowIndex).Value
                     row.Cells(14).Value = GridIchiran.Item(5, SelRowIndex).Value
@@ -712,7 +712,7 @@ Partial Public Class frmGraph
                         row.Cells(10).Value = csvKihon.Header4(11)
 
                         row.Cells(11).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-                        row.Cells(11).Value = csvKihon.Header4(_CELL_ROWS_HEIGHT)
+                        row.Cells(11).Value = csvKihon.Header4(12)
 
                         '0初期値をセット（比較時も含む）
                         '0：NMR なしモード 

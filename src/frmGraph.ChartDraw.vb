@@ -577,7 +577,7 @@ Partial Public Class frmGraph
                     Case 2
                         ' A flag of "1" plots this string's kind 2 curve as all-zero points, with
                         ' the point count still taken from clsGra.
-                        If GridSyousai.Rows(stc).Cells(_CELL_ROWS_HEIGHT).Value = "1" Then
+                        If GridSyousai.Rows(stc).Cells(12).Value = "1" Then
                             PtCounter = clsGra.RefKizZahyoPtNum(stc)
                             ReDim Preserve XPos(PtCounter)
                             ReDim Preserve YPos(PtCounter)
@@ -600,7 +600,7 @@ Partial Public Class frmGraph
                 If bMaxCalEn = True Then
                     ' The flag cell must hold an integer string or Parse throws, and ChartDrawAll
                     ' rethrows that exception.
-                    kidouFlg = Integer.Parse(GridSyousai.Rows(stc).Cells(_CELL_ROWS_HEIGHT).Value)
+                    kidouFlg = Integer.Parse(GridSyousai.Rows(stc).Cells(12).Value)
                     ' Kind 2 data is left out of the extents for any nonzero flag. Only the value
                     ' "1" replaces it with zeros when drawing, so other nonzero flags plot real
                     ' points that the axis range ignores.

@@ -29,7 +29,7 @@ Partial Public Class frmGraph
         End Try
 
     End Sub
-    Private Function BunkauKihonData(ByVal pData As CsvData, ByRef pDataDay() As CsvData) As Boolean
+    Private Function BunkatuKihonData(ByVal pData As CsvData, ByRef pDataDay() As CsvData) As Boolean
 
         Dim retflag As Boolean = False
 

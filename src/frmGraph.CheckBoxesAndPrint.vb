@@ -352,7 +352,7 @@ Partial Public Class frmGraph
                             ' The hidden mask column holds an integer as text. Integer.Parse
                             ' throws on an empty or non-numeric cell, and the exception reaches
                             ' the calling handler's message box.
-                            iMsk = Integer.Parse(CType(GridSyousai.Rows(I).Cells(_CELL_ROWS_HEIGHT).Value, String))
+                            iMsk = Integer.Parse(CType(GridSyousai.Rows(I).Cells(12).Value, String))
                             ' Bit &H1 marks column 10 and bit &H2 marks column 15. For example,
                             ' mask 3 turns both red and mask 2 turns only column 15 red.
                             If (iMsk And &H1) <> 0 Then
@@ -602,7 +602,7 @@ Partial Public Class frmGraph
             iDrawPosKihon(9) = 0
             iDrawPosKihon(10) = 0 '隠し列含む為一旦全列設定
             iDrawPosKihon(11) = 0
-            For i As Integer = _CELL_ROWS_HEIGHT To 19
+            For i As Integer = 12 To 19
                 iDrawPosKihon(i) = 0 '隠し列含む為一旦全列設定
             Next
             '-----------詳細-----------

@@ -203,7 +203,7 @@ Partial Public Class frmGraph
             Dim i As Integer = 0
 
             If HikakuChk = True Then
-                sDiff1 = GridData.Rows(SelRowIndex).Cells(_CELL_ROWS_HEIGHT).Value
+                sDiff1 = GridData.Rows(SelRowIndex).Cells(12).Value
                 ' Comparison entries are removed only when the row's column 16 holds the current
                 ' customer code. The row's column 12 (kind code) is the key that is matched against
                 ' column 7 of GridHikaku.
