@@ -653,20 +653,20 @@ Public Class clsGraph
     End Function
 
     Public Sub GraphZahyoInitialize()
-        Dim iError As Integer
+        Dim iStNo As Integer
         Try
-            For iError = 0 To 39
+            For iStNo = 0 To 39
                 '--2002.08.30--↓
-                ReDim clsZComSokteiIvDataX(iError)(0)
-                ReDim clsZComSokteiIvDataY(iError)(0)
-                ReDim clsZComKizyunIvDataX(iError)(0)
-                ReDim clsZComKizyunIvDataY(iError)(0)
+                ReDim clsZComSokteiIvDataX(iStNo)(0)
+                ReDim clsZComSokteiIvDataY(iStNo)(0)
+                ReDim clsZComKizyunIvDataX(iStNo)(0)
+                ReDim clsZComKizyunIvDataY(iStNo)(0)
                 '--2002.08.30--↑
-                clsZComSokteiIvDataX(iError)(0) = 0
-                clsZComSokteiIvDataY(iError)(0) = 0
-                clsZComKizyunIvDataX(iError)(0) = 0
-                clsZComKizyunIvDataY(iError)(0) = 0
-            Next iError
+                clsZComSokteiIvDataX(iStNo)(0) = 0
+                clsZComSokteiIvDataY(iStNo)(0) = 0
+                clsZComKizyunIvDataX(iStNo)(0) = 0
+                clsZComKizyunIvDataY(iStNo)(0) = 0
+            Next iStNo
         Catch ex As Exception
             Throw
         End Try
@@ -752,12 +752,12 @@ Public Class clsGraph
 
     '座標数初期化
     Public Sub InitZahyoPtNum()
-        Dim iError As Integer
+        Dim iStNo As Integer
         Try
-            For iError = 0 To 39
-                iGrhPtNumSok(iError) = 0
-                iGrhPtNumKiz(iError) = 0
-            Next iError
+            For iStNo = 0 To 39
+                iGrhPtNumSok(iStNo) = 0
+                iGrhPtNumKiz(iStNo) = 0
+            Next iStNo
         Catch ex As Exception
             Throw
         End Try
