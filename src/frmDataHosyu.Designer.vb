@@ -50,7 +50,7 @@ Partial Class frmDataHosyu
         Me.btnAllKaijyo = New System.Windows.Forms.Button()
         Me.btnAllSelect = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.rdoUnkouwn = New System.Windows.Forms.RadioButton()
+        Me.rdoUnknown = New System.Windows.Forms.RadioButton()
         Me.rdoKokyaku = New System.Windows.Forms.RadioButton()
         Me.lblMsg = New System.Windows.Forms.Label()
         Me.btnClose = New System.Windows.Forms.Button()
@@ -116,7 +116,7 @@ Partial Class frmDataHosyu
         Me.TabPage1.Controls.Add(Me.btnAllKaijyo)
         Me.TabPage1.Controls.Add(Me.btnAllSelect)
         Me.TabPage1.Controls.Add(Me.Label3)
-        Me.TabPage1.Controls.Add(Me.rdoUnkouwn)
+        Me.TabPage1.Controls.Add(Me.rdoUnknown)
         Me.TabPage1.Controls.Add(Me.rdoKokyaku)
         Me.TabPage1.Controls.Add(Me.lblMsg)
         Me.TabPage1.Controls.Add(Me.btnClose)
@@ -341,16 +341,16 @@ Partial Class frmDataHosyu
         Me.Label3.TabIndex = 0
         Me.Label3.Text = "測定データ一覧"
         '
-        'rdoUnkouwn
+        'rdoUnknown
         '
-        Me.rdoUnkouwn.AutoSize = True
-        Me.rdoUnkouwn.Location = New System.Drawing.Point(7, 185)
-        Me.rdoUnkouwn.Name = "rdoUnkouwn"
-        Me.rdoUnkouwn.Size = New System.Drawing.Size(128, 16)
-        Me.rdoUnkouwn.TabIndex = 8
-        Me.rdoUnkouwn.TabStop = True
-        Me.rdoUnkouwn.Text = "未登録データの削除"
-        Me.rdoUnkouwn.UseVisualStyleBackColor = True
+        Me.rdoUnknown.AutoSize = True
+        Me.rdoUnknown.Location = New System.Drawing.Point(7, 185)
+        Me.rdoUnknown.Name = "rdoUnknown"
+        Me.rdoUnknown.Size = New System.Drawing.Size(128, 16)
+        Me.rdoUnknown.TabIndex = 8
+        Me.rdoUnknown.TabStop = True
+        Me.rdoUnknown.Text = "未登録データの削除"
+        Me.rdoUnknown.UseVisualStyleBackColor = True
         '
         'rdoKokyaku
         '
@@ -662,7 +662,7 @@ Partial Class frmDataHosyu
     Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents lblRestoreMsg As System.Windows.Forms.Label
     Friend WithEvents btnRestoreClose As System.Windows.Forms.Button
-    Friend WithEvents rdoUnkouwn As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoUnknown As System.Windows.Forms.RadioButton
     Friend WithEvents rdoKokyaku As System.Windows.Forms.RadioButton
     Friend WithEvents btnAllKaijyo As System.Windows.Forms.Button
     Friend WithEvents btnAllSelect As System.Windows.Forms.Button

@@ -22,7 +22,7 @@ Public Class frmDataHosyu
         Me.TabControl1.TabPages(1).Text = CStr(clsLanguage.LanguageItemList(351))   'TAB名
         Me.TabControl1.TabPages(2).Text = CStr(clsLanguage.LanguageItemList(352))   'TAB名
         Me.rdoKokyaku.Text = CStr(clsLanguage.LanguageItemList(353))               '顧客割当済データの削除
-        Me.rdoUnkouwn.Text = CStr(clsLanguage.LanguageItemList(354))               '未登録データの削除
+        Me.rdoUnknown.Text = CStr(clsLanguage.LanguageItemList(354))               '未登録データの削除
         Me.Label4.Text = CStr(clsLanguage.LanguageItemList(355))                   '顧客名
         Me.Label24.Text = CStr(clsLanguage.LanguageItemList(356))                  '測定日
         Me.Label7.Text = CStr(clsLanguage.LanguageItemList(357))
@@ -83,7 +83,7 @@ Public Class frmDataHosyu
 
         '顧客名選択
         rdoKokyaku.Checked = True
-        rdoUnkouwn.Checked = False
+        rdoUnknown.Checked = False
 
         'データ復元
         chkDBOnly.Checked = False
@@ -894,7 +894,7 @@ LabelClose:
 
     End Function
 
-    Private Function DeleteCsvFileData(ByVal sUnkouwPath As String, ByVal sDir As String, ByVal sName As String, ByRef sErrMsg As String) As Boolean
+    Private Function DeleteCsvFileData(ByVal sUnknownPath As String, ByVal sDir As String, ByVal sName As String, ByRef sErrMsg As String) As Boolean
         Dim objFileAccess As clsFileIO      'ファイルアクセス用クラス
         Dim sFilePath As String
         Dim arrFiles As String()
@@ -907,7 +907,7 @@ LabelClose:
         objFileAccess = New clsFileIO
 
         'CSV削除
-        sFilePath = sUnkouwPath & "\" & sDir & "\" & sName
+        sFilePath = sUnknownPath & "\" & sDir & "\" & sName
         ' A missing file returns False and leaves sErrMsg unchanged, so the caller supplies its
         ' own message.
         If objFileAccess.pfCheckFile(sFilePath) = True Then
@@ -915,16 +915,16 @@ LabelClose:
 
                 'フォルダ内にファイルがなくなったフォルダも削除する
                 'フォルダ内にCSVファイルがあるか
-                If objFileAccess.pfGetFiles(sUnkouwPath & "\" & sDir, "????????.CSV", arrFiles) = True Then
+                If objFileAccess.pfGetFiles(sUnknownPath & "\" & sDir, "????????.CSV", arrFiles) = True Then
                     If arrFiles.Length < 1 Then
                         'フォルダ削除
-                        If objFileAccess.pfDeleteDir(sUnkouwPath & "\" & sDir) = False Then
-                            sErrMsg = CStr(clsLanguage.LanguageItemList(415) & sUnkouwPath & "\" & sDir)        'フォルダの削除に失敗しました
+                        If objFileAccess.pfDeleteDir(sUnknownPath & "\" & sDir) = False Then
+                            sErrMsg = CStr(clsLanguage.LanguageItemList(415) & sUnknownPath & "\" & sDir)        'フォルダの削除に失敗しました
                             GoTo LabelClose
                         End If
                     End If
                 Else
-                    sErrMsg = CStr(clsLanguage.LanguageItemList(416) & sUnkouwPath & "\" & sDir)
+                    sErrMsg = CStr(clsLanguage.LanguageItemList(416) & sUnknownPath & "\" & sDir)
                     GoTo LabelClose
                 End If
 

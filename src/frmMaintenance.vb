@@ -254,9 +254,9 @@ Public Class frmMaintenance
         If sDialogResult = System.Windows.Forms.DialogResult.OK Then
 
             '顧客情報クリア
-            Call ClearKotyakuTable(tblKokyaku)
+            Call ClearKokyakuTable(tblKokyaku)
 
-            ' With a blank name nothing is loaded, but ClearKotyakuTable has already emptied the
+            ' With a blank name nothing is loaded, but ClearKokyakuTable has already emptied the
             ' model list and coefficient boxes.
             If sKokyakuName.Trim <> String.Empty Then
                 ' 顧客名称
@@ -294,7 +294,7 @@ Public Class frmMaintenance
         mMaintenanceMode_Kokyaku = MaintenanceMode.Insert
         Me.lblModeKok.Text = LanguageItemList(172)      '新規登録
         ' 顧客情報クリア
-        Call ClearKotyakuTable(tblKokyaku)
+        Call ClearKokyakuTable(tblKokyaku)
         ' 顧客情報を画面にセット
         Call SetTableToGamen(tblKokyaku)
         ' パネルメーカー名称セット
@@ -395,7 +395,7 @@ Public Class frmMaintenance
         mMaintenanceMode_Kokyaku = MaintenanceMode.Update
         Me.lblModeKok.Text = LanguageItemList(173)      '変更
         ' 顧客情報クリア
-        Call ClearKotyakuTable(tblKokyaku)
+        Call ClearKokyakuTable(tblKokyaku)
         ' 顧客情報を画面にセット
         Call SetTableToGamen(tblKokyaku)
     End Sub
@@ -423,7 +423,7 @@ Public Class frmMaintenance
                     ' 顧客情報登録
                     If WkDBAccess.UpdateKokyaku(tblKokyaku, frmMain.sArrKokyaku, WkErrMsg) = True Then
                         ' 顧客情報を画面にセット
-                        Call ClearKotyakuTable(tblKokyaku)
+                        Call ClearKokyakuTable(tblKokyaku)
                         ' After a successful save the form is emptied, not reloaded.
                         Call SetTableToGamen(tblKokyaku)
                     Else
@@ -449,7 +449,7 @@ Public Class frmMaintenance
                     If MessageBox.Show(LanguageItemList(183) & txtKokyakuCode.Text & LanguageItemList(184) & vbCr & vbCr & LanguageItemList(185), LanguageItemList(182), MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                         If WkDBAccess.DeleteKokyakuInf(txtKokyakuCode.Text.Trim(), frmMain.sArrKokyaku) = True Then
                             ' 顧客情報を画面にセット
-                            Call ClearKotyakuTable(tblKokyaku)
+                            Call ClearKokyakuTable(tblKokyaku)
                             Call SetTableToGamen(tblKokyaku)
                         Else
                             MsgOut(lblMsgKok, "ERR", LanguageItemList(186) & txtKokyakuCode.Text.Trim() & LanguageItemList(187))
@@ -936,7 +936,7 @@ Public Class frmMaintenance
     '引数：tblKokyaku：テーブル
     '戻値：None
     '***************************************************************************************
-    Private Sub ClearKotyakuTable(ByRef tblKokyaku As clsDefine.KOKYAKU)
+    Private Sub ClearKokyakuTable(ByRef tblKokyaku As clsDefine.KOKYAKU)
 
         ' Besides emptying the record, this refills cmbMaker, empties the model list and blanks
         ' the coefficient boxes. Callers rely on that reset.

@@ -44,7 +44,7 @@ Partial Class frmWariate
         Me.Label2 = New System.Windows.Forms.Label()
         Me.btnClose = New System.Windows.Forms.Button()
         Me.btnAction = New System.Windows.Forms.Button()
-        Me.rdoWriate = New System.Windows.Forms.RadioButton()
+        Me.rdoWariate = New System.Windows.Forms.RadioButton()
         Me.rdoKaijyo = New System.Windows.Forms.RadioButton()
         Me.lblMsg = New System.Windows.Forms.Label()
         Me.lblStatus = New System.Windows.Forms.Label()
@@ -203,16 +203,16 @@ Partial Class frmWariate
         Me.btnAction.Text = "顧客割当"
         Me.btnAction.UseVisualStyleBackColor = True
         '
-        'rdoWriate
+        'rdoWariate
         '
-        Me.rdoWriate.AutoSize = True
-        Me.rdoWriate.Location = New System.Drawing.Point(25, 27)
-        Me.rdoWriate.Name = "rdoWriate"
-        Me.rdoWriate.Size = New System.Drawing.Size(71, 16)
-        Me.rdoWriate.TabIndex = 1
-        Me.rdoWriate.TabStop = True
-        Me.rdoWriate.Text = "顧客割当"
-        Me.rdoWriate.UseVisualStyleBackColor = True
+        Me.rdoWariate.AutoSize = True
+        Me.rdoWariate.Location = New System.Drawing.Point(25, 27)
+        Me.rdoWariate.Name = "rdoWariate"
+        Me.rdoWariate.Size = New System.Drawing.Size(71, 16)
+        Me.rdoWariate.TabIndex = 1
+        Me.rdoWariate.TabStop = True
+        Me.rdoWariate.Text = "顧客割当"
+        Me.rdoWariate.UseVisualStyleBackColor = True
         '
         'rdoKaijyo
         '
@@ -256,7 +256,7 @@ Partial Class frmWariate
         Me.Controls.Add(Me.lblStatus)
         Me.Controls.Add(Me.lblMsg)
         Me.Controls.Add(Me.rdoKaijyo)
-        Me.Controls.Add(Me.rdoWriate)
+        Me.Controls.Add(Me.rdoWariate)
         Me.Controls.Add(Me.btnAllKaijyo)
         Me.Controls.Add(Me.btnAllSelect)
         Me.Controls.Add(Me.btnDisp)
@@ -288,7 +288,7 @@ Partial Class frmWariate
     Friend WithEvents Label2 As Label
     Friend WithEvents btnClose As Button
     Friend WithEvents btnAction As Button
-    Friend WithEvents rdoWriate As RadioButton
+    Friend WithEvents rdoWariate As RadioButton
     Friend WithEvents rdoKaijyo As RadioButton
     Friend WithEvents lblMsg As Label
     Friend WithEvents Col1 As DataGridViewTextBoxColumn

@@ -6,7 +6,7 @@ Public Class frmWariate
     Private Sub frmWariate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         '言語によるテキスト表示 
         Me.Text = LanguageItemList(74)      '顧客情報の割当
-        rdoWriate.Text = LanguageItemList(85)   '顧客割当
+        rdoWariate.Text = LanguageItemList(85)   '顧客割当
         rdoKaijyo.Text = LanguageItemList(86)     '割当解除
         Label1.Text = LanguageItemList(75) '登録済顧客リスト
         Label2.Text = LanguageItemList(76) '測定データ一覧 
@@ -27,7 +27,7 @@ Public Class frmWariate
 
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
 
-        rdoWriate.Checked = True
+        rdoWariate.Checked = True
         rdoKaijyo.Checked = False
         ' The customer boxes are disabled so they can be set only through the dialog; the white
         ' background keeps them looking like normal fields.
@@ -101,7 +101,7 @@ Public Class frmWariate
     '-----------------------------------------------------------------------------------------------
     '顧客割当選択処理
     '-----------------------------------------------------------------------------------------------
-    Private Sub rdoWriate_CheckedChanged(sender As Object, e As EventArgs) Handles rdoWriate.CheckedChanged
+    Private Sub rdoWariate_CheckedChanged(sender As Object, e As EventArgs) Handles rdoWariate.CheckedChanged
         ' Clearing the grid on a mode switch keeps rows listed for one mode from being processed
         ' by the other.
         btnAction.Text = LanguageItemList(91)   '顧客割当
@@ -125,7 +125,7 @@ Public Class frmWariate
 
         Cursor = Cursors.WaitCursor
 
-        If rdoWriate.Checked = True Then
+        If rdoWariate.Checked = True Then
             Call DispWariateIchiran()
         Else
             Call DispKaijyoIchiran()
@@ -176,7 +176,7 @@ Public Class frmWariate
 
         Cursor = Cursors.WaitCursor
 
-        If rdoWriate.Checked Then
+        If rdoWariate.Checked Then
             Call KokyakuWariate()
             ' The list is rebuilt after assigning so moved files drop out, also when the
             ' assignment stopped partway.
@@ -280,7 +280,7 @@ proc_end:
         Dim objF As New clsFileIO
         Dim objDefine As New clsDefine()
         Dim objLine As DataGridViewRow
-        Dim sUnkouwPath As String
+        Dim sUnknownPath As String
         Dim sDir() As String = {""}
         Dim sFiles() As String = {""}
         Dim sFile() As String = {""}
@@ -293,24 +293,24 @@ proc_end:
         Dim num As Integer
 
         ' UNKNOWN is looked for as a sibling of the program folder.
-        sUnkouwPath = Application.StartupPath & "\..\UNKNOWN\"
+        sUnknownPath = Application.StartupPath & "\..\UNKNOWN\"
 
         GridIchiran.Rows.Clear()
 
         'ディレクトリ一覧取得
-        If objF.pfGetDirs(sUnkouwPath, "????????", sDir) = True Then
+        If objF.pfGetDirs(sUnknownPath, "????????", sDir) = True Then
             For dir = 0 To sDir.Length - 1
                 ' pfGetDirs returns full paths, and the prefix is cut by the length of
-                ' sUnkouwPath, so the returned paths must start with exactly this string; the 8
+                ' sUnknownPath, so the returned paths must start with exactly this string; the 8
                 ' characters after it are the folder name.
-                sDir(dir) = sDir(dir).Substring(sUnkouwPath.Length, 8)
+                sDir(dir) = sDir(dir).Substring(sUnknownPath.Length, 8)
             Next
             'ディレクトリ一覧を降順にソート
             Array.Sort(sDir)
             Array.Reverse(sDir)
             num = 0
             For dir = 0 To sDir.Length - 1
-                sDPath = sUnkouwPath & sDir(dir) & "\"
+                sDPath = sUnknownPath & sDir(dir) & "\"
                 'ファイル一覧取得
                 If objF.pfGetFiles(sDPath, "????????.CSV", sFile) = True Then
                     files = 0
@@ -463,7 +463,7 @@ proc_end:
         Dim objF As New clsFileIO
         Dim bolRtn As Boolean
         Dim row As Integer
-        Dim sCsvPath, sUnkouwPath As String
+        Dim sCsvPath, sUnknownPath As String
         Dim sDir As String
         Dim sFile As String
         Dim sErr As String = ""
@@ -502,21 +502,21 @@ proc_end:
                     sDir = GridIchiran(2, row).Value
                     sFile = GridIchiran(3, row).Value
                     sCsvPath = Application.StartupPath & "\..\CSV\"
-                    sUnkouwPath = Application.StartupPath & "\..\UNKNOWN"
+                    sUnknownPath = Application.StartupPath & "\..\UNKNOWN"
 
                     ' 測定管理への追加
                     If objDA.MakeKeisokuKanriData(txtKNo.Text, sDir, sFile, frmMain.sArrSokutei) = False Then
-                        Call MsgOut(lblMsg, "ERR", LanguageItemList(106) & sUnkouwPath & "\" & sDir & "\" & sFile)
+                        Call MsgOut(lblMsg, "ERR", LanguageItemList(106) & sUnknownPath & "\" & sDir & "\" & sFile)
                         GoTo proc_end
                     End If
 
                     ' CSVデータコピー（未確認→CSV）＆削除
-                    If CopyCsvData(sUnkouwPath, sCsvPath, sDir, sFile, sErrMsg) = False Then
+                    If CopyCsvData(sUnknownPath, sCsvPath, sDir, sFile, sErrMsg) = False Then
                         Call MsgOut(lblMsg, "ERR", LanguageItemList(107) & sCsvPath & "\" & sDir & "\" & sFile)
                         GoTo proc_end
                     End If
-                    If DeleteCsvDataUnkouw(sUnkouwPath, sDir, sFile, sErrMsg) = False Then
-                        Call MsgOut(lblMsg, "ERR", LanguageItemList(108) & sUnkouwPath & "\" & sDir & "\" & sFile)
+                    If DeleteCsvDataUnknown(sUnknownPath, sDir, sFile, sErrMsg) = False Then
+                        Call MsgOut(lblMsg, "ERR", LanguageItemList(108) & sUnknownPath & "\" & sDir & "\" & sFile)
                         GoTo proc_end
                     End If
                 End If
@@ -542,7 +542,7 @@ proc_end:
         Dim bolRtn As Boolean = False
         Dim sel As Integer
         Dim row As Integer
-        Dim sCsvPath, sUnkouwPath As String
+        Dim sCsvPath, sUnknownPath As String
         Dim sErrMsg As String = ""
         Dim sDir As String
         Dim sFile As String
@@ -551,10 +551,10 @@ proc_end:
 
         bolRtn = False
 
-        ' sCsvPath ends with a backslash and sUnkouwPath does not; CopyCsvToUnkouw joins sCsvPath
+        ' sCsvPath ends with a backslash and sUnknownPath does not; CopyCsvToUnknown joins sCsvPath
         ' directly to the folder name, so keep these endings as they are.
         sCsvPath = Application.StartupPath & "\..\CSV\"
-        sUnkouwPath = Application.StartupPath & "\..\UNKNOWN"
+        sUnknownPath = Application.StartupPath & "\..\UNKNOWN"
         sel = 0
         ' Rows are processed one by one and processing stops at the first failure; rows before it
         ' are already removed from the customer.
@@ -565,9 +565,9 @@ proc_end:
                 sFile = GridIchiran(3, row).Value
 
                 'CSVデータをCSVフォルダから移動（CSV⇒未確認）
-                If CopyCsvToUnkouw(sCsvPath, sUnkouwPath, sDir, sFile, sErrMsg) = False Then
-                    ' sErrMsg carries the reason set by CopyCsvToUnkouw.
-                    Call MsgOut(lblMsg, "ERR", LanguageItemList(110) & sErrMsg & " >" & sUnkouwPath & "\" & sDir & "\" & sFile)
+                If CopyCsvToUnknown(sCsvPath, sUnknownPath, sDir, sFile, sErrMsg) = False Then
+                    ' sErrMsg carries the reason set by CopyCsvToUnknown.
+                    Call MsgOut(lblMsg, "ERR", LanguageItemList(110) & sErrMsg & " >" & sUnknownPath & "\" & sDir & "\" & sFile)
                     GoTo proc_end
                 End If
             End If
@@ -592,7 +592,7 @@ proc_end:
     '-----------------------------------------------------------------------------------------------
     'CSVデータをコピー（未確認⇒CSV）
     '-----------------------------------------------------------------------------------------------
-    Private Function CopyCsvData(ByVal sUnkouwPath As String, ByVal sCSVPath As String, ByVal sDir As String, ByVal sName As String, ByRef sErrMsg As String) As Boolean
+    Private Function CopyCsvData(ByVal sUnknownPath As String, ByVal sCSVPath As String, ByVal sDir As String, ByVal sName As String, ByRef sErrMsg As String) As Boolean
 
         Dim objF As New clsFileIO
         Dim bolRtn As Boolean
@@ -602,7 +602,7 @@ proc_end:
 
         bolRtn = False
 
-        sDPathU = sUnkouwPath & "\" & sDir
+        sDPathU = sUnknownPath & "\" & sDir
         sDPathC = sCSVPath & "\" & sDir
         sFPathU = sDPathU & "\" & sName
         sFPathC = sDPathC & "\" & sName
@@ -633,7 +633,7 @@ proc_end:
     '-----------------------------------------------------------------------------------------------
     'CSVデータを削除（未確認フォルダ）
     '-----------------------------------------------------------------------------------------------
-    Private Function DeleteCsvDataUnkouw(ByVal sUnkouwPath As String, ByVal sDir As String, sName As String, ByRef sErrMsg As String) As Boolean
+    Private Function DeleteCsvDataUnknown(ByVal sUnknownPath As String, ByVal sDir As String, sName As String, ByRef sErrMsg As String) As Boolean
 
         Dim objF As New clsFileIO
         Dim bolRtn As Boolean
@@ -643,12 +643,12 @@ proc_end:
 
         bolRtn = False
 
-        sFPathU = sUnkouwPath & "\" & sDir & "\" & sName
+        sFPathU = sUnknownPath & "\" & sDir & "\" & sName
 
         ' A missing file returns False and leaves sErrMsg unchanged.
         If objF.pfCheckFile(sFPathU) Then
             If objF.pfDeleteFile(sFPathU) Then
-                sDPathU = sUnkouwPath & "\" & sDir
+                sDPathU = sUnknownPath & "\" & sDir
                 If objF.pfGetFiles(sDPathU, "????????.CSV", files) Then
                     ' OrElse means pfDeleteDir is attempted only when no "????????.CSV" file
                     ' remains in the folder.
@@ -678,7 +678,7 @@ proc_end:
     '-----------------------------------------------------------------------------------------------
     'CSVデータをCSVフォルダからコピー（CSV⇒未確認）＆削除
     '-----------------------------------------------------------------------------------------------
-    Private Function CopyCsvToUnkouw(ByVal sCsvPath As String, ByVal sUnkouwPath As String, ByVal sDate As String, ByVal sFileName As String, ByRef sErrMsg As String) As Boolean
+    Private Function CopyCsvToUnknown(ByVal sCsvPath As String, ByVal sUnknownPath As String, ByVal sDate As String, ByVal sFileName As String, ByRef sErrMsg As String) As Boolean
         Dim objDA As New clsDataAccess
         Dim objF As New clsFileIO
         Dim bolRtn As Boolean
@@ -698,14 +698,14 @@ proc_end:
         bDeleted = True
 
         sFPathC = sCsvPath & sDate & "\" & sFileName
-        sFPathU = sUnkouwPath & "\" & sDate & "\" & sFileName
+        sFPathU = sUnknownPath & "\" & sDate & "\" & sFileName
         If objF.pfCheckFile(sFPathC) Then
-            sDPathU = sUnkouwPath & "\" & sDate
+            sDPathU = sUnknownPath & "\" & sDate
             ' The folder under UNKNOWN is created again when missing, for example after it was
             ' removed along with its last file on assignment.
             If objF.pfCheckDir(sDPathU) = False Then
                 If objF.pfMakeDir(sDPathU) = False Then
-                    sErrMsg = LanguageItemList(119) & sUnkouwPath & "\" & sDate  '"ディレクトリ作成に失敗しました。"
+                    sErrMsg = LanguageItemList(119) & sUnknownPath & "\" & sDate  '"ディレクトリ作成に失敗しました。"
                     GoTo proc_end
                 Else
                     If objF.pfCopyFile(sFPathC, sFPathU, True) Then

@@ -64,7 +64,7 @@ Public Class DataHosyuTests
     <Fact>
     Public Sub DeletesUnregisteredData_FromUnknownAndCsv()
         Dim h = Open()
-        h.rdoUnkouwn.Checked = True
+        h.rdoUnknown.Checked = True
         h.btnDisp.PerformClick()
         Assert.Equal(1, h.GridIchiran.RowCount)
         h.btnDelete.PerformClick()
