@@ -1062,7 +1062,7 @@ LabelClose:
         Dim strFullPath As String
         Dim strMsg As String = ""
         Dim brtn As Boolean
-        Dim strResotrePath As String
+        Dim strRestorePath As String
 
 
         objFileIO = New clsFileIO
@@ -1077,7 +1077,7 @@ LabelClose:
         strFullPath = Application.StartupPath & "\..\"
 
         If Me.rdoRestore.Checked = True Then
-            strResotrePath = Me.lblRestoreFile.Text
+            strRestorePath = Me.lblRestoreFile.Text
             ' The selected restore folder path must be at least 9 characters long.
             If Me.lblRestoreFile.Text.Trim = "" Or Me.lblRestoreFile.Text.Length < 9 Then
                 Call MsgOut(Me.lblRestoreMsg, "ERR", CStr(clsLanguage.LanguageItemList(427))) 'データ復元フォルダが不正です
@@ -1114,7 +1114,7 @@ LabelClose:
         Else
             ' Initialisation skips the folder checks and the BACKUP step. It deletes and recreates
             ' CSV, UNKNOWN and DATA as empty folders.
-            strResotrePath = strFullPath & "INITDB\TRACE_PC_INIT.bak"
+            strRestorePath = strFullPath & "INITDB\TRACE_PC_INIT.bak"
         End If
 
 

@@ -639,7 +639,7 @@ Public Class frmMaintenance
         Dim sMakerCode As String = ""
         Dim sMakerName As String = ""
         Dim sMakerCodeHenkou As String = ""
-        Dim sMakerNameHennkou As String = ""
+        Dim sMakerNameHenkou As String = ""
         Dim sPanelkatasiki As String = ""
 
         MsgOut(lblMsgPnl, "INFO", "")
@@ -741,24 +741,24 @@ Public Class frmMaintenance
                 ' both were filled from frmMain.sArrMaker in the same order.
                 If cmbMakerNameHenkou.SelectedIndex >= 0 Then
                     sMakerCodeHenkou = sArrMakerName(cmbMakerNameHenkou.SelectedIndex).PanelMakerCD
-                    sMakerNameHennkou = sArrMakerName(cmbMakerNameHenkou.SelectedIndex).PanelMakerName
+                    sMakerNameHenkou = sArrMakerName(cmbMakerNameHenkou.SelectedIndex).PanelMakerName
                 End If
 
-                If sMakerNameHennkou = "" Then
+                If sMakerNameHenkou = "" Then
                     MsgOut(lblMsgPnl, "ERR", LanguageItemList(210))
                     Exit Sub
                 End If
 
                 ' Makers are compared by name. btnSaveMaker rejects duplicate names, so equal
                 ' names mean the same maker.
-                If sMakerName = sMakerNameHennkou Then
+                If sMakerName = sMakerNameHenkou Then
                     MsgOut(lblMsgPnl, "ERR", LanguageItemList(211))
                     Exit Sub
                 End If
 
                 If MessageBox.Show(LanguageItemList(213) & sPanelkatasiki & LanguageItemList(214) _
                                    & vbCr & sMakerName & LanguageItemList(215) _
-                                   & vbCr & sMakerNameHennkou & LanguageItemList(216) _
+                                   & vbCr & sMakerNameHenkou & LanguageItemList(216) _
                                    & vbCr & vbCr & LanguageItemList(217), LanguageItemList(212), MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
                     If dbaccess.ChangePanelMaker(sPanelkatasiki, sMakerCode, sMakerCodeHenkou, frmMain.sArrPanel) = True Then

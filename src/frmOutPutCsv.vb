@@ -207,7 +207,7 @@ Public Class frmOutPutCsv
         Dim idx As Integer = 0                          '汎用インデックス
         Dim sKanriNo As String = String.Empty           '検索ワード
         Dim sHizukeArray() As String = {""}             '日付
-        Dim sJiknArray() As String = {""}               '時刻
+        Dim sJikanArray() As String = {""}               '時刻
         Dim sHizuke As String = String.Empty            '項目編集格納変数(種別コード)
         Dim DataRow As DataGridViewRow                  'グリッドへの書き込み用バッファ
 
@@ -228,7 +228,7 @@ Public Class frmOutPutCsv
             sKanriNo = Me.txtKNo.Text
             ' The arrays start as {""}. A successful search whose first element is still empty
             ' means no records.
-            If cData.GetKeisokuKanri(sKanriNo, sHizukeArray, sJiknArray, frmMain.sArrSokutei) Then
+            If cData.GetKeisokuKanri(sKanriNo, sHizukeArray, sJikanArray, frmMain.sArrSokutei) Then
                 '該当データがある場合
                 If sHizukeArray(0).Length = 0 Then
                     '該当データがない場合
@@ -242,7 +242,7 @@ Public Class frmOutPutCsv
             End If
             'データがある場合の処理
             Dim grlp As Integer = 0 'DataGrid行数
-            ' Reads sJiknArray with the same index as sHizukeArray, so both arrays must have the
+            ' Reads sJikanArray with the same index as sHizukeArray, so both arrays must have the
             ' same length.
             For lp1 As Integer = 0 To sHizukeArray.Length - 1
 
@@ -263,7 +263,7 @@ Public Class frmOutPutCsv
                     .Cells(2).Value = sHizukeArray(lp1)
                     'ファイル名
                     .Cells(3).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-                    .Cells(3).Value = sJiknArray(lp1)
+                    .Cells(3).Value = sJikanArray(lp1)
                     '測定日（表示変換）
                     .Cells(4).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .Cells(4).Value = clsLanguage.DirDateToDispString(sHizukeArray(lp1))
@@ -272,11 +272,11 @@ Public Class frmOutPutCsv
                     ' Builds the displayed time from characters 0-1, 2-3 and 6-7 of the file name.
                     ' For example, "1234567890" shows as "12:34:78". Names shorter than 8
                     ' characters throw here.
-                    .Cells(5).Value = sJiknArray(lp1).Substring(0, 2) & ":" &
-                                      sJiknArray(lp1).Substring(2, 2) & ":" &
-                                      sJiknArray(lp1).Substring(6, 2)
+                    .Cells(5).Value = sJikanArray(lp1).Substring(0, 2) & ":" &
+                                      sJikanArray(lp1).Substring(2, 2) & ":" &
+                                      sJikanArray(lp1).Substring(6, 2)
                     'CSV種別
-                    sHizuke = sJiknArray(lp1).Substring(sJiknArray(lp1).Length - 8, 2)
+                    sHizuke = sJikanArray(lp1).Substring(sJikanArray(lp1).Length - 8, 2)
                     .Cells(6).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                     ' The position in P_CsvKind is also used as the index into P_CsvKindName, so
                     ' the two lists must stay in the same order. A code not in the list leaves the
