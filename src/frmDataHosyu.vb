@@ -254,7 +254,7 @@ Public Class frmDataHosyu
 
         '顧客選択ダイアログを表示
         Select Case clsLanguage.LanguageType
-            Case CLng(LanguageKind.Japanese)
+            Case LanguageKind.Japanese
                 ' The dialog opens 125 pixels below and 25 pixels right of the form's top-left
                 ' corner.
                 dlgLang.pbTop = Me.Top + 125
@@ -263,7 +263,7 @@ Public Class frmDataHosyu
                 resDLG = dlgLang.DialogResult
                 sKokyakuName = dlgLang.sKokyakuName
                 sKokyakuCode = dlgLang.sKokyakuCode
-            Case CLng(LanguageKind.English_US)
+            Case LanguageKind.English_US
                 dlgLangEN.pbTop = Me.Top + 125
                 dlgLangEN.pbLeft = Me.Left + 25
                 dlgLangEN.ShowDialog()

@@ -65,7 +65,7 @@ Partial Class frmGraph
     Dim Series74 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
     Dim Series75 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
     Dim Series76 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
-    Dim ReSources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGraph))
+    Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGraph))
     Me.GridKihon = New System.Windows.Forms.DataGridView()
     Me.Col1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
     Me.Col2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -1558,7 +1558,7 @@ Partial Class frmGraph
     Me.ClientSize = New System.Drawing.Size(1264, 711)
     Me.Controls.Add(Me.TabControl1)
     Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-    Me.Icon = CType(ReSources.GetObject("$this.Icon"), System.Drawing.Icon)
+    Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
     Me.Name = "frmGraph"
     Me.Text = "波形表示"
     CType(Me.GridKihon, System.ComponentModel.ISupportInitialize).EndInit()
