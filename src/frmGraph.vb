@@ -94,10 +94,6 @@ Partial Public Class frmGraph
     Dim GraPara_VA As clsDefine.GRAPARA_VA
     Dim GraPara_P1 As clsDefine.GRAPARA_P1
     Dim PanelInf As clsDefine.PANEL
-    ''' <summary>
-    ''' Declared without bounds, so the array is Nothing until it is ReDim'd or assigned, and must
-    ''' be checked before indexing or reading Length.
-    ''' </summary>
     Dim pcsvKihonDay() As clsDefine.CsvData
 
 
@@ -118,19 +114,12 @@ Partial Public Class frmGraph
     ''' </summary>
     Dim chkboxRowNum As Integer           '行選択チェックボックス配置行数
     Dim chkboxColNum As Integer           '行選択チェックボックス配置列数
-    ''' <summary>
-    ''' Starts False like the other Boolean fields here until code sets it.
-    ''' </summary>
     Dim chkboxEditCanMem As Boolean
     Dim selectStCountOld As Integer         '日報選択チェック場所記憶用
 
     Dim iMaxRowNumCom As Integer            '比較データのMAX行数
 
     Dim bChartDispSelEn As Boolean          '描画行選択ON/OFF
-    ''' <summary>
-    ''' Starts False, so checkbox events in the comparison table are processed until this mask is
-    ''' set.
-    ''' </summary>
     Dim bChkBoxEventMsk As Boolean          '比較テーブルのチェックボックス処理マスク
 
     ' スクロールバー
@@ -162,14 +151,8 @@ Partial Public Class frmGraph
     Dim bHikakuAddEn As Boolean
     Dim bKihonDelEn As Boolean
 
-    ''' <summary>
-    ''' Holds a value for comparison, and starts at 0 until code sets it.
-    ''' </summary>
     Dim iKizunCalCmp As Integer                 '基準曲関係設定比較用
     Dim sKizunCalErrMsg As String               '下限値計算不能となる理由
-    ''' <summary>
-    ''' Starts False, so no settings operation counts as in progress when the form is created.
-    ''' </summary>
     Dim bSettingFlg As Boolean                  '基準曲関係設定処理中FLG
     Dim bSetExeFlg As Boolean        '保管処理実行済みFlg
     Dim bCDrwClickFlg As Boolean
