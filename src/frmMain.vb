@@ -22,7 +22,7 @@ Public Class frmMain
     '   機能・・フォーム
     '
     '------------------------------------------------------------------------------------------------
-    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 言語設定  add start 2022/12/20
         If SetLanguageInfo() = False Then
             MessageBox.Show("data read error : language", "error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
