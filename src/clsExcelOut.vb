@@ -819,7 +819,7 @@ Public Class clsExcelOut
 			' Rows 6 to iPtCounter+7 make iPtCounter+2 rows: the title row, the label row and the
 			' longest curve. Columns run to index iStCounter*2-1, so 3 strings with at most 120
 			' points give A6:F127.
-			crange = CType(sheet.Range("A6:" & Num_RowNum_chg(iStCounter * 2 - 1) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
+			crange = CType(sheet.Range("A6:" & Num_ColName_chg(iStCounter * 2 - 1) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vDatI
 			ReleaseCom(crange)
 
@@ -830,7 +830,7 @@ Public Class clsExcelOut
 			' Offset 52 starts this block at column BA (index 52), so 3 strings end at BF. Each
 			' block has 52 columns before the next one begins, so the A, BA and DA blocks stay
 			' apart for up to 26 strings.
-			crange = CType(sheet.Range("BA6:" & Num_RowNum_chg(iStCounter * 2 - 1 + 52) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
+			crange = CType(sheet.Range("BA6:" & Num_ColName_chg(iStCounter * 2 - 1 + 52) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vDatP
 			ReleaseCom(crange)
 
@@ -839,7 +839,7 @@ Public Class clsExcelOut
 			iPtCounter = ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 2, sMaxSTCx, sMinSTCx, sMaxSTCy, sMinSTCy, False, iStaXposi, iStaYposi, vDatS)
 
 			' Offset 104 matches the DA start column; 3 strings end at DF.
-			crange = CType(sheet.Range("DA6:" & Num_RowNum_chg(iStCounter * 2 - 1 + 104) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
+			crange = CType(sheet.Range("DA6:" & Num_ColName_chg(iStCounter * 2 - 1 + 104) & (iPtCounter + 7).ToString), Microsoft.Office.Interop.Excel.Range)
 			crange.Value2 = vDatS
 			ReleaseCom(crange)
 
@@ -999,39 +999,33 @@ Public Class clsExcelOut
 
         Try
 
-            Dim tmp As String = ""
-            Dim tmp2 As Integer = 0
-            Dim b1000 As Boolean = False
-            Dim b500 As Boolean = False
-            Dim bo_PAR As Boolean = False
+            Dim sHantei As String = ""
+            Dim iHanteiBits As Integer = 0
             For i = 0 To grdGridData.RowCount - 1
 
                 If CBool(grdGridData.Rows(i).Cells(2).Value) Or _
                     CBool(grdGridData.Rows(i).Cells(3).Value) Or _
                     CBool(grdGridData.Rows(i).Cells(4).Value) Or _
                     CBool(grdGridData.Rows(i).Cells(5).Value) Then
-                    b1000 = CBool(grdGridData.Rows(i).Cells(3).Value)
-                    b500 = CBool(grdGridData.Rows(i).Cells(4).Value)
-                    bo_PAR = CBool(grdGridData.Rows(i).Cells(5).Value)
-                    tmp = grdGridData.Rows(i).Cells(21).Value
+                    sHantei = grdGridData.Rows(i).Cells(21).Value
 
                     ' Bit 1 marks a measured row set to "1000" and bit 2 one set to "500"; having
                     ' both gives 3 and the combined text. Rows that are not measured are ignored,
                     ' and no match returns "".
-                    If tmp = "1000" Then
-                        tmp2 = tmp2 Or &H1
-                    ElseIf tmp = "500" Then
-                        tmp2 = tmp2 Or &H2
+                    If sHantei = "1000" Then
+                        iHanteiBits = iHanteiBits Or &H1
+                    ElseIf sHantei = "500" Then
+                        iHanteiBits = iHanteiBits Or &H2
                     End If
 
                 End If
             Next
 
-            If tmp2 = &H1 Then
+            If iHanteiBits = &H1 Then
                 ret = clsLanguage.LanguageItemList(612)
-            ElseIf tmp2 = &H2 Then
+            ElseIf iHanteiBits = &H2 Then
                 ret = clsLanguage.LanguageItemList(613)
-            ElseIf tmp2 = &H3 Then
+            ElseIf iHanteiBits = &H3 Then
                 ret = clsLanguage.LanguageItemList(614)
             Else
                 ret = ""
@@ -1052,7 +1046,7 @@ Public Class clsExcelOut
     ''' <param name="iNum"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function Num_RowNum_chg(ByVal iNum As Integer) As String
+    Private Function Num_ColName_chg(ByVal iNum As Integer) As String
         Dim ret As String
         Try
 
