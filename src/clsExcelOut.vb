@@ -677,7 +677,7 @@ Public Class clsExcelOut
 
 		Try
 
-			Dim iRet As Integer, iStCounter As Integer, iPtCounter As Integer
+			Dim iStCounter As Integer, iPtCounter As Integer
 
 			Dim iSizeincrement As Integer = 100
 
@@ -714,9 +714,9 @@ Public Class clsExcelOut
 
 			' The first pass of each chart kind only collects min and max into the Single
 			' variables; the arrays are filled by the second pass below.
-			iRet = ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 0, sMaxIVx, sMinIVx, sMaxIVy, sMinIVy, True, iStaXposi, iStaYposi, vDatI)
-			iRet = ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 1, sMaxPVx, sMinPVX, sMaxPVy, sMinPVY, True, iStaXposi, iStaYposi, vDatP)
-			iRet = ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 2, sMaxSTCx, sMinSTCx, sMaxSTCy, sMinSTCy, True, iStaXposi, iStaYposi, vDatS)
+			Call ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 0, sMaxIVx, sMinIVx, sMaxIVy, sMinIVy, True, iStaXposi, iStaYposi, vDatI)
+			Call ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 1, sMaxPVx, sMinPVX, sMaxPVy, sMinPVY, True, iStaXposi, iStaYposi, vDatP)
+			Call ExcelOutOutputZahyoProc_ZahyoOut(iStCounter, iSizeincrement, 2, sMaxSTCx, sMinSTCx, sMaxSTCy, sMinSTCy, True, iStaXposi, iStaYposi, vDatS)
 
 			'①Base領域出力(5行)
 

@@ -21,7 +21,6 @@ Partial Public Class frmGraph
 
             With Grid
                 Dim rowCnt As Integer = .RowCount       '行数
-                Dim colCnt As Integer = .ColumnCount    '列数
                 Dim row As Integer
 
                 For row = 0 To rowCnt - 1
