@@ -385,7 +385,6 @@ LPEND:
     ''' </remarks>
     Private Sub btnOutputCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutputCSV.Click
 
-        Dim cFiles As New clsFileIO()
         Dim sCsvPath As String                  'CSVファイルPath
         Dim sSDCardPath As String               'SDカードルートTOP
         Dim sDate As String                     'Date
@@ -449,7 +448,6 @@ LPEND:
 
 LPEND:
         Me.Cursor = Cursors.Default
-        cFiles = Nothing
 
     End Sub
 

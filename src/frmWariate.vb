@@ -460,7 +460,6 @@ proc_end:
     '-----------------------------------------------------------------------------------------------
     Private Function KokyakuWariate() As Boolean
         Dim objDA As New clsDataAccess
-        Dim objF As New clsFileIO
         Dim bolRtn As Boolean
         Dim row As Integer
         Dim sCsvPath, sUnknownPath As String
@@ -598,7 +597,6 @@ proc_end:
         Dim bolRtn As Boolean
         Dim sDPathU, sDPathC As String
         Dim sFPathU, sFPathC As String
-        Dim files(-1) As String
 
         bolRtn = False
 
@@ -684,7 +682,6 @@ proc_end:
         Dim bolRtn As Boolean
         Dim sDPathU As String
         Dim sFPathC, sFPathU As String
-        Dim files(-1) As String
         Dim bDeleted As Boolean = False
 
         bolRtn = False
