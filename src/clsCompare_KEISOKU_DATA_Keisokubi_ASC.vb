@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-
 Public Class clsCompare_KEISOKU_DATA_Keisokubi_ASC
 	Implements IComparer
 	
