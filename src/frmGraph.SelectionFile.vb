@@ -79,7 +79,10 @@ Partial Public Class frmGraph
                         FileName1 = .FileName
 
                         ' The whole text is built before the file is opened, so an error while
-                        ' building leaves any existing file untouched.
+                        ' building leaves any existing file untouched. The settings tab is brought
+                        ' forward first (the graph tab's boxes are copied onto it), as a box on a
+                        ' hidden tab reads Visible False.
+                        TabControl1.SelectedIndex = 0
                         Call SelSaveCsvCreateAll(WriteStr)
 
                         'ファイルへの書き込み

@@ -201,8 +201,10 @@ Public Class GraphTests
         f.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub SelectionIsSavedToAFile_AndLoadedBack()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>      ' saved from the close prompt while the graph tab shows
+    Public Sub SelectionIsSavedToAFile_AndLoadedBack(fromGraphTab As Boolean)
         Customer()
         WriteUtf8(P("DATA", "USER.CSV"), UserRow("0001", "Yamada, Taro", "ﾔﾏﾀﾞ", "0001", "P-250"))
         Reload()
@@ -210,9 +212,16 @@ Public Class GraphTests
         f.chkKisoTokuseiSetei.Checked = True
         Dim path = P("selection.csv")
         File.Delete(path)
-        Using m As New ModalAnswer(Sub(d) If ModalAnswer.MessageText(d) Is Nothing Then ModalAnswer.ChooseFile(d, path) Else d.Close())
-            f.btnSelSave.PerformClick()
-            Assert.Equal({clsLanguage.LanguageItemList(609)}, m.Messages)
+        If fromGraphTab Then
+            Using New ModalAnswer()
+                f.btnGraphDisp.PerformClick()
+            End Using
+        End If
+        Using m As New ModalAnswer(Sub(d)
+                                       If ModalAnswer.MessageText(d) Is Nothing Then ModalAnswer.ChooseFile(d, path) Else d.DialogResult = DialogResult.Yes
+                                   End Sub)
+            If fromGraphTab Then f.Close() Else f.btnSelSave.PerformClick()
+            Assert.Equal(clsLanguage.LanguageItemList(609), m.Messages.Last())
         End Using
         Assert.Equal("SELSAVE", File.ReadAllLines(path, Text.Encoding.GetEncoding(932))(0))
         f.Dispose()
@@ -226,6 +235,7 @@ Public Class GraphTests
         Assert.Equal(2, g.GridKihonData.RowCount)
         Assert.Equal("Yamada, Taro", g.GridKihonData.Rows(0).Cells(15).Value)
         Assert.True(g.chkKisoTokuseiSetei.Checked)
+        Assert.True(g.chkIVTokuseiSetei.Visible And g.chkKisoTokuseiSetei.Visible And g.chkKokyaku.Visible)
         Assert.Equal(4, g.GridSyousai.RowCount)
         g.Dispose()
     End Sub
