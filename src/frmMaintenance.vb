@@ -1400,6 +1400,14 @@ Public Class frmMaintenance
         If frmMain.fReadData(errMsg) = False Then
             MsgOut(lblMsgKok, "ERR", errMsg)
         End If
+        ' The panel tab's maker list and combos are refilled from the reloaded makers, as after
+        ' a maker save.
+        sArrMakerName.Clear()
+        Call SetPanelMakerList(lstPanelMakerName)
+        sArrMakerName.Clear()
+        SetPanelMakerCombo(cmbPanelMakerName)
+        sArrMakerName.Clear()
+        SetPanelMakerCombo(cmbMakerNameHenkou)
 
     End Sub
 

@@ -120,6 +120,8 @@ Public Class MaintenanceTests
         Assert.Equal(clsLanguage.LanguageItemList(530), f.lblMsgKok.Text)
         Assert.Equal("Imported", CType(Main.sArrKokyaku(0), clsDefine.KOKYAKU).sKokyakuName)
         Assert.Single(Main.sArrMaker)
+        Assert.Equal({"Maker X"}, f.cmbPanelMakerName.Items.Cast(Of String)())   ' the panel tab follows the import
+        Assert.Equal({"Maker X"}, f.cmbMakerNameHenkou.Items.Cast(Of String)())
         f.Dispose()
     End Sub
 
