@@ -1401,13 +1401,15 @@ Public Class frmMaintenance
             MsgOut(lblMsgKok, "ERR", errMsg)
         End If
         ' The panel tab's maker list and combos are refilled from the reloaded makers, as after
-        ' a maker save.
+        ' a maker save, and so is the customer tab's maker combo.
         sArrMakerName.Clear()
         Call SetPanelMakerList(lstPanelMakerName)
         sArrMakerName.Clear()
         SetPanelMakerCombo(cmbPanelMakerName)
         sArrMakerName.Clear()
         SetPanelMakerCombo(cmbMakerNameHenkou)
+        sArrMakerName.Clear()
+        SetPanelMakerCombo(cmbMaker)
 
     End Sub
 

@@ -106,6 +106,7 @@ Public Class MaintenanceTests
     <Fact>
     Public Sub ImportsTheMasterFilesFromAFolder_AndReloads()
         Dim f = Open()
+        f.btnSinki.PerformClick()                                       ' cmbMaker lists Maker A and Maker B
         Dim src = P("BK")
         WriteUtf8(Path.Combine(src, "USER.CSV"), UserRow("0009", "Imported", "ｲﾝﾎﾟｰﾄ"))
         WriteUtf8(Path.Combine(src, "PANEL.CSV"), """P-1"",""0001"",""0.1"",""0.2"",""0.3"",""0.4"",")
@@ -122,6 +123,7 @@ Public Class MaintenanceTests
         Assert.Single(Main.sArrMaker)
         Assert.Equal({"Maker X"}, f.cmbPanelMakerName.Items.Cast(Of String)())   ' the panel tab follows the import
         Assert.Equal({"Maker X"}, f.cmbMakerNameHenkou.Items.Cast(Of String)())
+        Assert.Equal({"Maker X"}, f.cmbMaker.Items.Cast(Of String)())             ' and so does the customer tab
         f.Dispose()
     End Sub
 
